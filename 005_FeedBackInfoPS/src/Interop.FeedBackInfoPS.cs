@@ -1,0 +1,235 @@
+namespace FeedBackInfoPS
+{
+    using System;
+    using System.Runtime.CompilerServices;
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// Hidden COM sink that receives the control's outgoing events and forwards each one to the
+    /// matching delegate field; a null field means that event is silently ignored.
+    /// </summary>
+    [TypeLibType(TypeLibTypeFlags.FHidden), ClassInterface(ClassInterfaceType.None)]
+    public sealed class __FeedBackInfoControl_SinkHelper : __FeedBackInfoControl
+    {
+        public __FeedBackInfoControl_ClickEventHandler m_ClickDelegate = null;
+        public __FeedBackInfoControl_DblClickEventHandler m_DblClickDelegate = null;
+        public __FeedBackInfoControl_KeyDownEventHandler m_KeyDownDelegate = null;
+        public __FeedBackInfoControl_KeyPressEventHandler m_KeyPressDelegate = null;
+        public __FeedBackInfoControl_KeyUpEventHandler m_KeyUpDelegate = null;
+        public __FeedBackInfoControl_MouseDownEventHandler m_MouseDownDelegate = null;
+        public __FeedBackInfoControl_MouseMoveEventHandler m_MouseMoveDelegate = null;
+        public __FeedBackInfoControl_MouseUpEventHandler m_MouseUpDelegate = null;
+        public __FeedBackInfoControl_ChangeEventHandler m_ChangeDelegate = null;
+        /// <summary>
+        /// Each handler field holds at most one delegate; assigning a new one replaces the previous
+        /// handler rather than adding to it.
+        /// </summary>
+        public __FeedBackInfoControl_WasChangedEventHandler m_WasChangedDelegate = null;
+        /// <summary>
+        /// m_dwCookie starts at zero and only holds a meaningful value once something stores one in
+        /// it here; code that detaches the sink needs the value kept for that connection.
+        /// </summary>
+        public int m_dwCookie = 0;
+
+        internal __FeedBackInfoControl_SinkHelper()
+        {
+        }
+
+        public void Click()
+        {
+            if (this.m_ClickDelegate != null)
+            {
+                this.m_ClickDelegate();
+                return;
+            }
+        }
+
+        public void DblClick()
+        {
+            if (this.m_DblClickDelegate != null)
+            {
+                this.m_DblClickDelegate();
+                return;
+            }
+        }
+
+        /// <summary>
+        /// The ref parameters are marshaled In/Out, so a handler that changes a or b hands the new
+        /// value back to the control through the ref argument.
+        /// </summary>
+        public void KeyDown(ref short a, ref short b)
+        {
+            if (this.m_KeyDownDelegate != null)
+            {
+                this.m_KeyDownDelegate(ref a, ref b);
+                return;
+            }
+        }
+
+        /// <summary>
+        /// A handler can overwrite a through the ref argument, and the new value is returned to the
+        /// control.
+        /// </summary>
+        public void KeyPress(ref short a)
+        {
+            if (this.m_KeyPressDelegate != null)
+            {
+                this.m_KeyPressDelegate(ref a);
+                return;
+            }
+        }
+
+        public void KeyUp(ref short a, ref short b)
+        {
+            if (this.m_KeyUpDelegate != null)
+            {
+                this.m_KeyUpDelegate(ref a, ref b);
+                return;
+            }
+        }
+
+        /// <summary>
+        /// Arguments pass through unchanged in the same order as the dispatch interface: two
+        /// shorts, then two floats.
+        /// </summary>
+        public void MouseDown(ref short a, ref short b, ref float c, ref float d)
+        {
+            if (this.m_MouseDownDelegate != null)
+            {
+                this.m_MouseDownDelegate(ref a, ref b, ref c, ref d);
+                return;
+            }
+        }
+
+        public void MouseMove(ref short a, ref short b, ref float c, ref float d)
+        {
+            if (this.m_MouseMoveDelegate != null)
+            {
+                this.m_MouseMoveDelegate(ref a, ref b, ref c, ref d);
+                return;
+            }
+        }
+
+        public void MouseUp(ref short a, ref short b, ref float c, ref float d)
+        {
+            if (this.m_MouseUpDelegate != null)
+            {
+                this.m_MouseUpDelegate(ref a, ref b, ref c, ref d);
+                return;
+            }
+        }
+
+        public void Change()
+        {
+            if (this.m_ChangeDelegate != null)
+            {
+                this.m_ChangeDelegate();
+                return;
+            }
+        }
+
+        public void WasChanged()
+        {
+            if (this.m_WasChangedDelegate != null)
+            {
+                this.m_WasChangedDelegate();
+                return;
+            }
+        }
+    }
+
+    /// <summary>
+    /// Coclass for the ActiveX control; ComSourceInterfaces names __FeedBackInfoControl as its
+    /// event source, which the sink helper's interface implements.
+    /// </summary>
+    [Guid("AA04CFB9-158E-44E9-A52F-B42AB5262431"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("FeedBackInfoPS.__FeedBackInfoControl\0\0"), TypeLibType(TypeLibTypeFlags.FControl), ComImport]
+    public class FeedBackInfoControlClass : _FeedBackInfoControl, FeedBackInfoControl, __FeedBackInfoControl_Event {
+        /// <summary>
+        /// The DispId must match the one on _FeedBackInfoControl.Refresh, because calls are
+        /// dispatched by this identifier.
+        /// </summary>
+        [DispId(0x6003000F), MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void Refresh();
+    }
+
+    /// <summary>
+    /// Dual default interface of the control; FHidden keeps it out of normal type browsing.
+    /// </summary>
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), Guid("DBC4104C-21E8-46A5-B4B9-EB718432CC77"), ComImport]
+    public interface _FeedBackInfoControl {
+        [DispId(0x6003000F), MethodImpl(MethodImplOptions.InternalCall)]
+        void Refresh();
+    }
+
+    /// <summary>
+    /// Dispatch-only event interface, so the control finds each handler by DispId (1 to 10) rather
+    /// than by name or declaration order. Renumbering any DispId here breaks the link to the
+    /// control's events.
+    /// </summary>
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), Guid("16079314-1465-4BD6-AA7D-D655DDBACFA9"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport]
+    public interface __FeedBackInfoControl {
+        /// <summary>
+        /// PreserveSig applies to every event here, so each method is called with its declared
+        /// signature and no HRESULT rewriting.
+        /// </summary>
+        [DispId(1), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void Click();
+        [DispId(2), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void DblClick();
+        /// <summary>
+        /// I2 and R4 fix the wire types at 16-bit integers and 32-bit floats, so these must stay
+        /// short and float.
+        /// </summary>
+        [DispId(3), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void KeyDown([MarshalAs(UnmanagedType.I2), In, Out] ref short KeyCode, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift);
+        [DispId(4), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void KeyPress([MarshalAs(UnmanagedType.I2), In, Out] ref short KeyAscii);
+        [DispId(5), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void KeyUp([MarshalAs(UnmanagedType.I2), In, Out] ref short KeyCode, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift);
+        [DispId(6), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void MouseDown([MarshalAs(UnmanagedType.I2), In, Out] ref short Button, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift, [MarshalAs(UnmanagedType.R4), In, Out] ref float X, [MarshalAs(UnmanagedType.R4), In, Out] ref float Y);
+        [DispId(7), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void MouseMove([MarshalAs(UnmanagedType.I2), In, Out] ref short Button, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift, [MarshalAs(UnmanagedType.R4), In, Out] ref float X, [MarshalAs(UnmanagedType.R4), In, Out] ref float Y);
+        [DispId(8), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void MouseUp([MarshalAs(UnmanagedType.I2), In, Out] ref short Button, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift, [MarshalAs(UnmanagedType.R4), In, Out] ref float X, [MarshalAs(UnmanagedType.R4), In, Out] ref float Y);
+        [DispId(9), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void Change();
+        [DispId(10), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void WasChanged();
+    }
+
+    /// <summary>
+    /// ComVisible(false) keeps the handler delegates from being exposed to COM; they are used only
+    /// on the managed side. Their parameter lists must match the event interface exactly, including
+    /// ref and marshaling, because the sink passes arguments through directly.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_ChangeEventHandler();
+
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_ClickEventHandler();
+
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_DblClickEventHandler();
+
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_KeyDownEventHandler([MarshalAs(UnmanagedType.I2), In, Out] ref short KeyCode, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift);
+
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_KeyPressEventHandler([MarshalAs(UnmanagedType.I2), In, Out] ref short KeyAscii);
+
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_KeyUpEventHandler([MarshalAs(UnmanagedType.I2), In, Out] ref short KeyCode, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift);
+
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_MouseDownEventHandler([MarshalAs(UnmanagedType.I2), In, Out] ref short Button, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift, [MarshalAs(UnmanagedType.R4), In, Out] ref float X, [MarshalAs(UnmanagedType.R4), In, Out] ref float Y);
+
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_MouseMoveEventHandler([MarshalAs(UnmanagedType.I2), In, Out] ref short Button, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift, [MarshalAs(UnmanagedType.R4), In, Out] ref float X, [MarshalAs(UnmanagedType.R4), In, Out] ref float Y);
+
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_MouseUpEventHandler([MarshalAs(UnmanagedType.I2), In, Out] ref short Button, [MarshalAs(UnmanagedType.I2), In, Out] ref short Shift, [MarshalAs(UnmanagedType.R4), In, Out] ref float X, [MarshalAs(UnmanagedType.R4), In, Out] ref float Y);
+
+    [ComVisible(false)]
+    public delegate void __FeedBackInfoControl_WasChangedEventHandler();
+}
