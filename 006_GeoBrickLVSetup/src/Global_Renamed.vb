@@ -643,6 +643,11 @@ Module Global_Renamed
 		FOURAXES = 2
 	End Enum
 
+	'Motor types, as MotorInfoForm's type list numbers them (Motor.MotorType)
+	Public Enum MotorClass
+		ACINDUCTION = 1
+	End Enum
+
 
 	Structure Motor
 		Dim MotorType As Short
