@@ -904,7 +904,7 @@ TestCommandError:
                 ' SetGains reuses this value. It changes it only for MotorType 4 with integral
                 ' gain checked, where it becomes 2.
                 damping_ratio = 1.8
-                If IGCheck.CheckState = vbChecked Then
+                If IGCheck.CheckState = System.Windows.Forms.CheckState.Checked Then
                     alfa = 0.45 * bandwidth * TWO_PI
                 Else
                     alfa = 0
@@ -938,7 +938,7 @@ TestCommandError:
                 Else
                     PmacDoc.SetIVariableLong(DeviceNo, MotorNo * 100 + 31, Ix31)
                 End If
-                If IGCheck.CheckState = vbChecked Then
+                If IGCheck.CheckState = System.Windows.Forms.CheckState.Checked Then
                     Ix33 = 0.001 * (I10val / 8388608) * 8388607 * (bandwidth * TWO_PI * TWO_PI * bandwidth) * alfa / kp_times_k
                     If Ix33 > 8388607 Then Ix33 = 8388607
                     If Not (I133Oldval = 0) Or Ix33 = 8388607 Then
@@ -946,7 +946,7 @@ TestCommandError:
                         PmacDoc.SetIVariableLong(DeviceNo, MotorNo * 100 + 33, Ix33)
                     End If
                 End If
-                If FFCheck.CheckState = vbChecked Then
+                If FFCheck.CheckState = System.Windows.Forms.CheckState.Checked Then
                     Ix35 = (1024 * 64 * 1024) / (I108val * Ix30 * max_hardware_gain)
                     Ix35 = Ix35 * 1000 * 1000 / (I10val / 8388608 * (I10val / 8388608))
                     If I135Oldval = 0 Then
@@ -1064,7 +1064,7 @@ TestCommandError:
             msg = "Increase your testing current and test it again."
             MsgBox(msg, MsgBoxStyle.OkOnly, "Obtained bandwidth is too low!")
         Else
-            If IGCheck.CheckState = vbChecked Then
+            If IGCheck.CheckState = System.Windows.Forms.CheckState.Checked Then
                 alfa = 0.45 * bandwidth * TWO_PI
                 ' MotorType 4 uses a smaller integral term (0.05 instead of 0.45) and damping 2.
                 If MotorSpec(CurrentMotor).MotorType = 4 Then
@@ -1082,7 +1082,7 @@ TestCommandError:
             Ix31 = (12.566370614 * bandwidth * damping_ratio + alfa) * 128 * I108val / (I109val * kp_times_k * 0.001 * (I10val / 8388608))
             If Ix31 > 8388607 Then Ix31 = 8388607
             If Not Ix31 = 8388607 Then PmacDoc.SetIVariableLong(DeviceNo, MotorNo * 100 + 31, Ix31)
-            If IGCheck.CheckState = vbChecked Then
+            If IGCheck.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Ix33 = 0.001 * (I10val / 8388608) * 8388607 * (bandwidth * TWO_PI * TWO_PI * bandwidth) * alfa / kp_times_k
                 If Ix33 > 8388607 Then Ix33 = 8388607
                 If Not Ix33 = 8388607 Then PmacDoc.SetIVariableLong(DeviceNo, MotorNo * 100 + 33, Ix33)
@@ -1090,7 +1090,7 @@ TestCommandError:
                 PmacDoc.SetIVariableLong(DeviceNo, MotorNo * 100 + 33, 0)
 
             End If
-            If FFCheck.CheckState = vbChecked Then
+            If FFCheck.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Ix35 = (1024 * 64 * 1024) / (I108val * Ix30 * max_hardware_gain)
                 Ix35 = Ix35 * 1000 * 1000 / (I10val / 8388608 * (I10val / 8388608))
                 PmacDoc.SetIVariableLong(DeviceNo, MotorNo * 100 + 35, Ix35)
