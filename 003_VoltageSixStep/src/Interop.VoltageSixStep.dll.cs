@@ -1,5 +1,7 @@
 #pragma warning disable 1591
 
+[assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Interop.Tests")]
+
 namespace VoltageSixStep {
     using System;
     using System.Runtime.InteropServices;
@@ -184,6 +186,164 @@ namespace VoltageSixStep {
     }
     
     /// <summary>
+    ///__VoltSxStControl_Event Interface: the control's events as add and remove pairs
+    ///</summary>
+    [ComVisible(false)]
+    public interface __VoltSxStControl_Event {
+        
+        void add_VTSucess(__VoltSxStControl_VTSucessEventHandler handler);
+        void remove_VTSucess(__VoltSxStControl_VTSucessEventHandler handler);
+        void add_Click(__VoltSxStControl_ClickEventHandler handler);
+        void remove_Click(__VoltSxStControl_ClickEventHandler handler);
+        void add_DblClick(__VoltSxStControl_DblClickEventHandler handler);
+        void remove_DblClick(__VoltSxStControl_DblClickEventHandler handler);
+        void add_KeyDown(__VoltSxStControl_KeyDownEventHandler handler);
+        void remove_KeyDown(__VoltSxStControl_KeyDownEventHandler handler);
+        void add_KeyPress(__VoltSxStControl_KeyPressEventHandler handler);
+        void remove_KeyPress(__VoltSxStControl_KeyPressEventHandler handler);
+        void add_KeyUp(__VoltSxStControl_KeyUpEventHandler handler);
+        void remove_KeyUp(__VoltSxStControl_KeyUpEventHandler handler);
+        void add_MouseDown(__VoltSxStControl_MouseDownEventHandler handler);
+        void remove_MouseDown(__VoltSxStControl_MouseDownEventHandler handler);
+        void add_MouseMove(__VoltSxStControl_MouseMoveEventHandler handler);
+        void remove_MouseMove(__VoltSxStControl_MouseMoveEventHandler handler);
+        void add_MouseUp(__VoltSxStControl_MouseUpEventHandler handler);
+        void remove_MouseUp(__VoltSxStControl_MouseUpEventHandler handler);
+    }
+    
+    /// <summary>
+    /// Joins handlers to the control's __VoltSxStControl connection point. Each add advises a sink
+    /// helper of its own that holds the handler; each remove unadvises the first sink holding an
+    /// equal handler of that event, and the last remove lets the connection point go, so the next
+    /// add looks it up again.
+    ///</summary>
+    [ComVisible(false)]
+    internal sealed class __VoltSxStControl_EventProvider : __VoltSxStControl_Event {
+        
+        private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;
+        
+        private System.Collections.ArrayList m_aEventSinkHelpers;
+        
+        private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
+        
+        public __VoltSxStControl_EventProvider(object pContainer) {
+            this.m_ConnectionPointContainer = ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(pContainer));
+        }
+        
+        private void Add(Action<__VoltSxStControl_SinkHelper> setDelegate) {
+            lock (this) {
+                if ((this.m_ConnectionPoint == null)) {
+                    Guid riid = typeof(__VoltSxStControl).GUID;
+                    this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out this.m_ConnectionPoint);
+                    this.m_aEventSinkHelpers = new System.Collections.ArrayList();
+                }
+                __VoltSxStControl_SinkHelper sinkHelper = new __VoltSxStControl_SinkHelper();
+                this.m_ConnectionPoint.Advise(sinkHelper, out sinkHelper.m_dwCookie);
+                setDelegate(sinkHelper);
+                this.m_aEventSinkHelpers.Add(sinkHelper);
+            }
+        }
+        
+        private void Remove(Func<__VoltSxStControl_SinkHelper, Delegate> getDelegate, Delegate handler) {
+            lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
+                for (int i = 0; (i < this.m_aEventSinkHelpers.Count); i++) {
+                    __VoltSxStControl_SinkHelper sinkHelper = ((__VoltSxStControl_SinkHelper)(this.m_aEventSinkHelpers[i]));
+                    Delegate sinkDelegate = getDelegate(sinkHelper);
+                    if (((sinkDelegate != null) && sinkDelegate.Equals(handler))) {
+                        this.m_aEventSinkHelpers.RemoveAt(i);
+                        this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+                        if ((this.m_aEventSinkHelpers.Count == 0)) {
+                            // A control written in managed code hands out a managed connection
+                            // point, which has no COM reference to release.
+                            if (Marshal.IsComObject(this.m_ConnectionPoint)) {
+                                Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                            }
+                            this.m_ConnectionPoint = null;
+                            this.m_aEventSinkHelpers = null;
+                        }
+                        return;
+                    }
+                }
+            }
+        }
+        
+        public void add_VTSucess(__VoltSxStControl_VTSucessEventHandler handler) {
+            this.Add(sinkHelper => sinkHelper.m_VTSucessDelegate = handler);
+        }
+        
+        public void remove_VTSucess(__VoltSxStControl_VTSucessEventHandler handler) {
+            this.Remove(sinkHelper => sinkHelper.m_VTSucessDelegate, handler);
+        }
+        
+        public void add_Click(__VoltSxStControl_ClickEventHandler handler) {
+            this.Add(sinkHelper => sinkHelper.m_ClickDelegate = handler);
+        }
+        
+        public void remove_Click(__VoltSxStControl_ClickEventHandler handler) {
+            this.Remove(sinkHelper => sinkHelper.m_ClickDelegate, handler);
+        }
+        
+        public void add_DblClick(__VoltSxStControl_DblClickEventHandler handler) {
+            this.Add(sinkHelper => sinkHelper.m_DblClickDelegate = handler);
+        }
+        
+        public void remove_DblClick(__VoltSxStControl_DblClickEventHandler handler) {
+            this.Remove(sinkHelper => sinkHelper.m_DblClickDelegate, handler);
+        }
+        
+        public void add_KeyDown(__VoltSxStControl_KeyDownEventHandler handler) {
+            this.Add(sinkHelper => sinkHelper.m_KeyDownDelegate = handler);
+        }
+        
+        public void remove_KeyDown(__VoltSxStControl_KeyDownEventHandler handler) {
+            this.Remove(sinkHelper => sinkHelper.m_KeyDownDelegate, handler);
+        }
+        
+        public void add_KeyPress(__VoltSxStControl_KeyPressEventHandler handler) {
+            this.Add(sinkHelper => sinkHelper.m_KeyPressDelegate = handler);
+        }
+        
+        public void remove_KeyPress(__VoltSxStControl_KeyPressEventHandler handler) {
+            this.Remove(sinkHelper => sinkHelper.m_KeyPressDelegate, handler);
+        }
+        
+        public void add_KeyUp(__VoltSxStControl_KeyUpEventHandler handler) {
+            this.Add(sinkHelper => sinkHelper.m_KeyUpDelegate = handler);
+        }
+        
+        public void remove_KeyUp(__VoltSxStControl_KeyUpEventHandler handler) {
+            this.Remove(sinkHelper => sinkHelper.m_KeyUpDelegate, handler);
+        }
+        
+        public void add_MouseDown(__VoltSxStControl_MouseDownEventHandler handler) {
+            this.Add(sinkHelper => sinkHelper.m_MouseDownDelegate = handler);
+        }
+        
+        public void remove_MouseDown(__VoltSxStControl_MouseDownEventHandler handler) {
+            this.Remove(sinkHelper => sinkHelper.m_MouseDownDelegate, handler);
+        }
+        
+        public void add_MouseMove(__VoltSxStControl_MouseMoveEventHandler handler) {
+            this.Add(sinkHelper => sinkHelper.m_MouseMoveDelegate = handler);
+        }
+        
+        public void remove_MouseMove(__VoltSxStControl_MouseMoveEventHandler handler) {
+            this.Remove(sinkHelper => sinkHelper.m_MouseMoveDelegate, handler);
+        }
+        
+        public void add_MouseUp(__VoltSxStControl_MouseUpEventHandler handler) {
+            this.Add(sinkHelper => sinkHelper.m_MouseUpDelegate = handler);
+        }
+        
+        public void remove_MouseUp(__VoltSxStControl_MouseUpEventHandler handler) {
+            this.Remove(sinkHelper => sinkHelper.m_MouseUpDelegate, handler);
+        }
+    }
+    
+    /// <summary>
     ///VoltSxStControlClass Coclass wrapper class
     ///</summary>
     [ComImport()]
@@ -201,6 +361,36 @@ namespace VoltageSixStep {
         [DispId(1610809413)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void Refresh();
+        
+        // Events, served by __VoltSxStControl_EventProvider
+        
+        public virtual extern void add_VTSucess(__VoltSxStControl_VTSucessEventHandler handler);
+        public virtual extern void remove_VTSucess(__VoltSxStControl_VTSucessEventHandler handler);
+        public virtual extern void add_Click(__VoltSxStControl_ClickEventHandler handler);
+        public virtual extern void remove_Click(__VoltSxStControl_ClickEventHandler handler);
+        public virtual extern void add_DblClick(__VoltSxStControl_DblClickEventHandler handler);
+        public virtual extern void remove_DblClick(__VoltSxStControl_DblClickEventHandler handler);
+        public virtual extern void add_KeyDown(__VoltSxStControl_KeyDownEventHandler handler);
+        public virtual extern void remove_KeyDown(__VoltSxStControl_KeyDownEventHandler handler);
+        public virtual extern void add_KeyPress(__VoltSxStControl_KeyPressEventHandler handler);
+        public virtual extern void remove_KeyPress(__VoltSxStControl_KeyPressEventHandler handler);
+        public virtual extern void add_KeyUp(__VoltSxStControl_KeyUpEventHandler handler);
+        public virtual extern void remove_KeyUp(__VoltSxStControl_KeyUpEventHandler handler);
+        public virtual extern void add_MouseDown(__VoltSxStControl_MouseDownEventHandler handler);
+        public virtual extern void remove_MouseDown(__VoltSxStControl_MouseDownEventHandler handler);
+        public virtual extern void add_MouseMove(__VoltSxStControl_MouseMoveEventHandler handler);
+        public virtual extern void remove_MouseMove(__VoltSxStControl_MouseMoveEventHandler handler);
+        public virtual extern void add_MouseUp(__VoltSxStControl_MouseUpEventHandler handler);
+        public virtual extern void remove_MouseUp(__VoltSxStControl_MouseUpEventHandler handler);
+    }
+    
+    /// <summary>
+    ///VoltSxStControl coclass interface: the control's default interface and its events
+    ///</summary>
+    [ComImport()]
+    [Guid("8AD6FEA1-42FE-42DF-A0F7-CE9CD5E128F7")]
+    [CoClass(typeof(VoltSxStControlClass))]
+    public interface VoltSxStControl : _VoltSxStControl, __VoltSxStControl_Event {
     }
     
     /// <summary>
