@@ -3,6 +3,8 @@
 namespace PID
 {
     using System.Runtime.InteropServices;
+    // The control's dispatch interface in this naming is the default interface _PIDControl.
+    using _DIPIDControl = _PIDControl;
     
     
     /// <summary>
@@ -87,34 +89,11 @@ namespace PID
 
     /// <summary>
     /// Handlers of these types are stored in the sink helper. Their argument lists must stay in the
-    /// same order as the event interface methods they are called from.
+    /// same order as the event interface methods they are called from. The other handler types,
+    /// which pass the key and mouse arguments by reference, are declared beside __PIDControl.
     /// </summary>
     [ComVisibleAttribute(false)]
     public delegate void __PIDControl_PIDSucessEventHandler(int x, int iChanel);
-
-    [ComVisibleAttribute(false)]
-    public delegate void __PIDControl_ClickEventHandler();
-
-    [ComVisibleAttribute(false)]
-    public delegate void __PIDControl_DblClickEventHandler();
-
-    [ComVisibleAttribute(false)]
-    public delegate void __PIDControl_KeyDownEventHandler(short KeyCode, short Shift);
-
-    [ComVisibleAttribute(false)]
-    public delegate void __PIDControl_KeyPressEventHandler(short KeyAscii);
-
-    [ComVisibleAttribute(false)]
-    public delegate void __PIDControl_KeyUpEventHandler(short KeyCode, short Shift);
-
-    [ComVisibleAttribute(false)]
-    public delegate void __PIDControl_MouseDownEventHandler(short Button, short Shift, int X, int Y);
-
-    [ComVisibleAttribute(false)]
-    public delegate void __PIDControl_MouseMoveEventHandler(short Button, short Shift, int X, int Y);
-
-    [ComVisibleAttribute(false)]
-    public delegate void __PIDControl_MouseUpEventHandler(short Button, short Shift, int X, int Y);
 
     /// <summary>
     /// Each event has an add and remove pair named like C# event accessors. The event provider
@@ -168,28 +147,8 @@ namespace PID
     //===================================================================
 
     [ComVisible(false)]
-    [ClassInterface(ClassInterfaceType.None)]
-    internal sealed class __PIDControl_SinkHelper : _DIPIDControlEvents
+    public sealed partial class __PIDControl_SinkHelper : _DIPIDControlEvents
     {
-        /// <summary>
-        /// Set from Advise before the sink goes into the list, and used only to unadvise this sink.
-        /// </summary>
-        public int m_dwCookie;
-
-        // Each typed event has an instance of the corresponding delegate.
-        public __PIDControl_PIDSucessEventHandler m_PIDSucessDelegate = null;
-        /// <summary>
-        /// Only one of these fields is ever set on a sink, by the add method that created it.
-        /// </summary>
-        public __PIDControl_ClickEventHandler m_ClickDelegate = null;
-        public __PIDControl_DblClickEventHandler m_DblClickDelegate = null;
-        public __PIDControl_KeyDownEventHandler m_KeyDownDelegate = null;
-        public __PIDControl_KeyPressEventHandler m_KeyPressDelegate = null;
-        public __PIDControl_KeyUpEventHandler m_KeyUpDelegate = null;
-        public __PIDControl_MouseDownEventHandler m_MouseDownDelegate = null;
-        public __PIDControl_MouseMoveEventHandler m_MouseMoveDelegate = null;
-        public __PIDControl_MouseUpEventHandler m_MouseUpDelegate = null;
-
         // sums up all event callbacks
         #region _DIPIDControlEvents Members
 
@@ -201,63 +160,50 @@ namespace PID
         		m_PIDSucessDelegate(x, iChanel);
         }
 
-        public void Click()
-        {
-        	if (m_ClickDelegate != null)
-        		m_ClickDelegate();
-        }
-
-        public void DblClick()
-        {
-        	if (m_DblClickDelegate != null)
-        		m_DblClickDelegate();
-        }
+        // Click, DblClick and KeyPress take the same arguments here as in __PIDControl; the other
+        // part of this class implements them for both interfaces.
 
         /// <summary>
-        /// The component passes KeyCode by reference, but the handler receives a copy, so a handler
-        /// cannot change the key code the component sees.
+        /// The component passes KeyCode by reference, and the handler receives it by reference, so
+        /// a key code the handler changes is the one the component sees.
         /// </summary>
         public void KeyDown(ref short KeyCode, short Shift)
         {
         	if (m_KeyDownDelegate != null)
-        		m_KeyDownDelegate(KeyCode, Shift);
+        		m_KeyDownDelegate(ref KeyCode, ref Shift);
         }
 
         /// <summary>
-        /// KeyAscii is passed to the handler by value, so changes a handler makes are not returned
-        /// to the component.
-        /// </summary>
-        public void KeyPress(ref short KeyAscii)
-        {
-        	if (m_KeyPressDelegate != null)
-        		m_KeyPressDelegate(KeyAscii);
-        }
-
-        /// <summary>
-        /// As with KeyDown, KeyCode reaches the handler as a copy and any change stays local.
+        /// As with KeyDown, a key code the handler changes goes back to the component.
         /// </summary>
         public void KeyUp(ref short KeyCode, short Shift)
         {
         	if (m_KeyUpDelegate != null)
-        		m_KeyUpDelegate(KeyCode, Shift);
+        		m_KeyUpDelegate(ref KeyCode, ref Shift);
         }
 
+        /// <summary>
+        /// X and Y arrive here as whole numbers and reach the handler as the floats it takes.
+        /// </summary>
         public void MouseDown(short Button, short Shift, int X, int Y)
         {
+        	float fX = X, fY = Y;
         	if (m_MouseDownDelegate != null)
-        		m_MouseDownDelegate(Button, Shift, X, Y);
+        		m_MouseDownDelegate(ref Button, ref Shift, ref fX, ref fY);
         }
 
         public void MouseMove(short Button, short Shift, int X, int Y)
         {
+        	float fX = X, fY = Y;
         	if (m_MouseMoveDelegate != null)
-        		m_MouseMoveDelegate(Button, Shift, X, Y);
+        		m_MouseMoveDelegate(ref Button, ref Shift, ref fX, ref fY);
         }
 
         public void MouseUp(short Button, short Shift, int X, int Y)
         {
+        	float fX = X, fY = Y;
         	if (m_MouseUpDelegate != null)
-        		m_MouseUpDelegate(Button, Shift, X, Y);
+        		m_MouseUpDelegate(ref Button, ref Shift, ref fX, ref fY);
         }
         #endregion
     }
@@ -375,8 +321,10 @@ namespace PID
                             {
                                 // The connection point is released only once no sinks are left.
                                 // While any handler is still added, it stays held for their
-                                // Unadvise calls.
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                                // Unadvise calls. A control written in managed code hands out a
+                                // managed connection point, which has no COM reference to release.
+                                if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                             }
@@ -427,7 +375,8 @@ namespace PID
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
                             if (nCount == 1)
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                                if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                             }
@@ -478,7 +427,8 @@ namespace PID
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
                             if (nCount == 1)
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                                if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                             }
@@ -529,7 +479,8 @@ namespace PID
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
                             if (nCount == 1)
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                                if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                             }
@@ -580,7 +531,8 @@ namespace PID
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
                             if (nCount == 1)
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                                if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                             }
@@ -631,7 +583,8 @@ namespace PID
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
                             if (nCount == 1)
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                                if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                             }
@@ -682,7 +635,8 @@ namespace PID
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
                             if (nCount == 1)
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                                if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                             }
@@ -733,7 +687,8 @@ namespace PID
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
                             if (nCount == 1)
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                                if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                             }
@@ -784,7 +739,8 @@ namespace PID
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
                             if (nCount == 1)
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                                if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                                 m_ConnectionPoint = null;
                                 m_aEventSinkHelpers = null;
                             }

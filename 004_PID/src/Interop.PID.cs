@@ -2,16 +2,18 @@ using System;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 using System.Runtime.InteropServices.ComTypes;
+[assembly: InternalsVisibleTo("Interop.Tests")]
 namespace PID
 {
 	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[ClassInterface(ClassInterfaceType.None)]
-	public sealed class __PIDControl_SinkHelper
+	public sealed partial class __PIDControl_SinkHelper
 		: __PIDControl
 	{
 		/// <summary>
 		/// Each delegate field is null until a handler is attached; the matching sink method checks
 		/// for null first and otherwise does nothing, so an unhandled event is simply dropped.
+		/// Only one of these fields is ever set on a sink, by the add method that created it.
 		/// </summary>
 		public __PIDControl_PIDSucessEventHandler m_PIDSucessDelegate = null;
 		public __PIDControl_ClickEventHandler m_ClickDelegate = null;
@@ -24,14 +26,9 @@ namespace PID
 		public __PIDControl_MouseUpEventHandler m_MouseUpDelegate = null;
 		/// <summary>
 		/// Connection cookie kept for the sink's advise; it stays 0 until a connection is made.
+		/// Set from Advise before the sink goes into the list, and used only to unadvise this sink.
 		/// </summary>
 		public int m_dwCookie = 0;
-
-		public void PIDSucess()
-		{
-			if (m_PIDSucessDelegate != null)
-				m_PIDSucessDelegate();
-		}
 
 		public void Click()
 		{
@@ -118,6 +115,47 @@ namespace PID
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[DispId(1610809374)]
 		public virtual extern void Refresh();
+
+		// Events, served by __PIDControl_EventProvider
+
+		public virtual extern void add_PIDSucess(__PIDControl_PIDSucessEventHandler handler);
+		public virtual extern void remove_PIDSucess(__PIDControl_PIDSucessEventHandler handler);
+
+		public virtual extern void add_Click(__PIDControl_ClickEventHandler handler);
+		public virtual extern void remove_Click(__PIDControl_ClickEventHandler handler);
+
+		public virtual extern void add_DblClick(__PIDControl_DblClickEventHandler handler);
+		public virtual extern void remove_DblClick(__PIDControl_DblClickEventHandler handler);
+
+		public virtual extern void add_KeyDown(__PIDControl_KeyDownEventHandler handler);
+		public virtual extern void remove_KeyDown(__PIDControl_KeyDownEventHandler handler);
+
+		public virtual extern void add_KeyPress(__PIDControl_KeyPressEventHandler handler);
+		public virtual extern void remove_KeyPress(__PIDControl_KeyPressEventHandler handler);
+
+		public virtual extern void add_KeyUp(__PIDControl_KeyUpEventHandler handler);
+		public virtual extern void remove_KeyUp(__PIDControl_KeyUpEventHandler handler);
+
+		public virtual extern void add_MouseDown(__PIDControl_MouseDownEventHandler handler);
+		public virtual extern void remove_MouseDown(__PIDControl_MouseDownEventHandler handler);
+
+		public virtual extern void add_MouseMove(__PIDControl_MouseMoveEventHandler handler);
+		public virtual extern void remove_MouseMove(__PIDControl_MouseMoveEventHandler handler);
+
+		public virtual extern void add_MouseUp(__PIDControl_MouseUpEventHandler handler);
+		public virtual extern void remove_MouseUp(__PIDControl_MouseUpEventHandler handler);
+	}
+
+	/// <summary>
+	/// Coclass interface: the control's default interface and its events under one name.
+	/// </summary>
+	[ComImport]
+	[Guid("DCA40103-2045-4562-A028-FE497ACE917E")]
+	[CoClass(typeof(PIDControlClass))]
+	public interface PIDControl
+		: _PIDControl,
+		__PIDControl_Event
+	{
 	}
 
 	/// <summary>
@@ -132,9 +170,6 @@ namespace PID
 		[DispId(1610809374)]
 		void Refresh();
 	}
-
-	[ComVisible(false)]
-	public delegate void __PIDControl_PIDSucessEventHandler();
 
 	[ComVisible(false)]
 	public delegate void __PIDControl_ClickEventHandler();
@@ -176,11 +211,12 @@ namespace PID
 	{
 		/// <summary>
 		/// PreserveSig keeps each event's signature exactly as declared, with no HRESULT
-		/// translation.
+		/// translation. The control passes x and iChanel with PIDSucess, as _DIPIDControlEvents
+		/// declares.
 		/// </summary>
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(1)]
-		void PIDSucess();
+		void PIDSucess(int x, int iChanel);
 
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(2)]
@@ -213,5 +249,28 @@ namespace PID
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(9)]
 		void MouseUp([In, Out] ref short Button, [In, Out] ref short Shift, [In, Out] ref float X, [In, Out] ref float Y);
+	}
+
+	/// <summary>
+	/// The cleanup Dispose runs, and the collector when Dispose was not called: every sink still
+	/// advised is unadvised and the connection point is let go.
+	/// </summary>
+	internal sealed partial class __PIDControl_EventProvider
+	{
+		~__PIDControl_EventProvider()
+		{
+			lock (this)
+			{
+				if (m_ConnectionPoint != null)
+				{
+					foreach (__PIDControl_SinkHelper eventSinkHelper in m_aEventSinkHelpers)
+						m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
+					if (Marshal.IsComObject(m_ConnectionPoint))
+						Marshal.ReleaseComObject(m_ConnectionPoint);
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			}
+		}
 	}
 }
