@@ -142,14 +142,16 @@ namespace FeedBackInfoPS
     /// Coclass for the ActiveX control; ComSourceInterfaces names __FeedBackInfoControl as its
     /// event source, which the sink helper's interface implements.
     /// </summary>
-    [Guid("AA04CFB9-158E-44E9-A52F-B42AB5262431"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("FeedBackInfoPS.__FeedBackInfoControl\0\0"), TypeLibType(TypeLibTypeFlags.FControl), ComImport]
-    public class FeedBackInfoControlClass : _FeedBackInfoControl, FeedBackInfoControl, __FeedBackInfoControl_Event {
+    [Guid("AA04CFB9-158E-44E9-A52F-B42AB5262431"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("FeedBackInfoPS.__FeedBackInfoControl\0\0"), TypeLibType(TypeLibTypeFlags.FControl)]
+    public partial class FeedBackInfoControlClass : _FeedBackInfoControl, FeedBackInfoControl, __FeedBackInfoControl_Event {
         /// <summary>
         /// The DispId must match the one on _FeedBackInfoControl.Refresh, because calls are
         /// dispatched by this identifier.
         /// </summary>
-        [DispId(0x6003000F), MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void Refresh();
+        [DispId(0x6003000F)]
+        public override void Refresh() {
+            base.Refresh();
+        }
     }
 
     /// <summary>
@@ -157,8 +159,76 @@ namespace FeedBackInfoPS
     /// </summary>
     [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), Guid("DBC4104C-21E8-46A5-B4B9-EB718432CC77"), ComImport]
     public interface _FeedBackInfoControl {
+        [DispId(0x6803000B)]
+        int BackColor { get; set; }
+        [DispId(0x6803000A)]
+        int ForeColor { get; set; }
+        [DispId(0x68030009)]
+        bool Enabled { get; set; }
+        [DispId(-512)]
+        stdole.StdFont Font { get; set; }
+        [DispId(0x68030008)]
+        short BackStyle { get; set; }
+        [DispId(0x68030007)]
+        short BorderStyle { get; set; }
+        [DispId(0x68030006)]
+        string ToolTipText { get; set; }
+        [DispId(0x68030005)]
+        short EncoderChannel { get; set; }
+        [DispId(0x68030004)]
+        short MotorNo { get; set; }
+        [DispId(0x68030003)]
+        short EncoderFor { get; set; }
+        [DispId(0x68030002)]
+        bool LinorRot { get; set; }
+        [DispId(0x68030001)]
+        string CountsperUnit { get; set; }
+        [DispId(0x68030000)]
+        bool InorMM { get; set; }
         [DispId(0x6003000F), MethodImpl(MethodImplOptions.InternalCall)]
         void Refresh();
+    }
+
+    /// <summary>
+    /// The coclass interface: the control's default interface together with its events.
+    /// </summary>
+    [Guid("DBC4104C-21E8-46A5-B4B9-EB718432CC77"), CoClass(typeof(FeedBackInfoControlClass)), ComImport]
+    public interface FeedBackInfoControl : _FeedBackInfoControl, __FeedBackInfoControl_Event {
+    }
+
+    /// <summary>
+    /// The events of __FeedBackInfoControl as .NET events; __FeedBackInfoControl_EventProvider
+    /// connects each handler to the control's connection point.
+    /// </summary>
+    [ComEventInterface(typeof(__FeedBackInfoControl), typeof(__FeedBackInfoControl_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
+    public interface __FeedBackInfoControl_Event {
+        event __FeedBackInfoControl_ClickEventHandler Click;
+        event __FeedBackInfoControl_DblClickEventHandler DblClick;
+        event __FeedBackInfoControl_KeyDownEventHandler KeyDown;
+        event __FeedBackInfoControl_KeyPressEventHandler KeyPress;
+        event __FeedBackInfoControl_KeyUpEventHandler KeyUp;
+        event __FeedBackInfoControl_MouseDownEventHandler MouseDown;
+        event __FeedBackInfoControl_MouseMoveEventHandler MouseMove;
+        event __FeedBackInfoControl_MouseUpEventHandler MouseUp;
+        event __FeedBackInfoControl_ChangeEventHandler Change;
+        event __FeedBackInfoControl_WasChangedEventHandler WasChanged;
+    }
+
+    /// <summary>
+    /// The interface's events on the provider; each forwards to the add_/remove_ method of the same
+    /// name.
+    /// </summary>
+    internal sealed partial class __FeedBackInfoControl_EventProvider {
+        event __FeedBackInfoControl_ClickEventHandler __FeedBackInfoControl_Event.Click { add { add_Click(value); } remove { remove_Click(value); } }
+        event __FeedBackInfoControl_DblClickEventHandler __FeedBackInfoControl_Event.DblClick { add { add_DblClick(value); } remove { remove_DblClick(value); } }
+        event __FeedBackInfoControl_KeyDownEventHandler __FeedBackInfoControl_Event.KeyDown { add { add_KeyDown(value); } remove { remove_KeyDown(value); } }
+        event __FeedBackInfoControl_KeyPressEventHandler __FeedBackInfoControl_Event.KeyPress { add { add_KeyPress(value); } remove { remove_KeyPress(value); } }
+        event __FeedBackInfoControl_KeyUpEventHandler __FeedBackInfoControl_Event.KeyUp { add { add_KeyUp(value); } remove { remove_KeyUp(value); } }
+        event __FeedBackInfoControl_MouseDownEventHandler __FeedBackInfoControl_Event.MouseDown { add { add_MouseDown(value); } remove { remove_MouseDown(value); } }
+        event __FeedBackInfoControl_MouseMoveEventHandler __FeedBackInfoControl_Event.MouseMove { add { add_MouseMove(value); } remove { remove_MouseMove(value); } }
+        event __FeedBackInfoControl_MouseUpEventHandler __FeedBackInfoControl_Event.MouseUp { add { add_MouseUp(value); } remove { remove_MouseUp(value); } }
+        event __FeedBackInfoControl_ChangeEventHandler __FeedBackInfoControl_Event.Change { add { add_Change(value); } remove { remove_Change(value); } }
+        event __FeedBackInfoControl_WasChangedEventHandler __FeedBackInfoControl_Event.WasChanged { add { add_WasChanged(value); } remove { remove_WasChanged(value); } }
     }
 
     /// <summary>
