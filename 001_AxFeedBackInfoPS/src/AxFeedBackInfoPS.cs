@@ -4,6 +4,7 @@ using System.Runtime.InteropServices;
 using System.Drawing;
 using System.Windows.Forms;
 using stdole;
+using Font = System.Drawing.Font;
 namespace AxFeedBackInfoPS
 {
 	/// <summary>
