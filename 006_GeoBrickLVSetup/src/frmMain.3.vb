@@ -310,8 +310,8 @@ Critical_Error:
         Dim i As Short
         ' Runs downward because each Close removes a form from OpenForms and shifts the later
         ' indices; index 0 is left out.
-        For i = Application.OpenForms.Count - 1 To 1 Step -1
-            Call Application.OpenForms.Item(i).Close()
+        For i = System.Windows.Forms.Application.OpenForms.Count - 1 To 1 Step -1
+            Call System.Windows.Forms.Application.OpenForms.Item(i).Close()
         Next i
 
         Exit Sub

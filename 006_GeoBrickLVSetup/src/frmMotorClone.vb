@@ -103,7 +103,7 @@ Friend Class frmMotorClone
 
     Private Sub OKButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click
         For MotorTo As Short = 1 To 8
-            If MotorToCheck(MotorTo - 1).CheckState = CheckState.Checked Then
+            If MotorToCheck(MotorTo - 1).CheckState = System.Windows.Forms.CheckState.Checked Then
                 MotorSpec(MotorTo).Resistance = MotorSpec(MotorFrom).Resistance
                 MotorSpec(MotorTo).RatedCurrent = MotorSpec(MotorFrom).RatedCurrent
                 MotorSpec(MotorTo).PeakCurrent = MotorSpec(MotorFrom).PeakCurrent
