@@ -330,8 +330,8 @@ Module Global_Renamed
 	
 	''' <summary>
 	''' Appends a row at index TotalEntryNumber and links the motor to it as number TotalEntryNumber
-	''' + 1, because links are 1-based and 0 means none. Rows holds 65 entries, indices 0 to 64; an
-	''' append past that goes out of range.
+	''' + 1, because links are 1-based and 0 means none. Its lines follow the table's last line,
+	''' TotalLinesNumber. Rows holds 65 entries, indices 0 to 64; an append past that goes out of range.
 	''' </summary>
 	Sub AddPosEntry(ByVal MCopy As Motor,ByVal MNum As Integer, ByVal ELines As Integer, ByVal PContents As Integer)
 		
@@ -340,12 +340,12 @@ Module Global_Renamed
 		EEntryTable.Rows(EEntryTable.TotalEntryNumber).Contents = PContents
 		EEntryTable.Rows(EEntryTable.TotalEntryNumber).Channel = MCopy.PosEncChan
 		EEntryTable.Rows(EEntryTable.TotalEntryNumber).Number = EEntryTable.TotalEntryNumber + 1
-		EEntryTable.Rows(EEntryTable.TotalEntryNumber).StartI8xxx = 8000 + EEntryTable.TotalEntryNumber
-		EEntryTable.Rows(EEntryTable.TotalEntryNumber).EndI8xxx = 8000 + EEntryTable.TotalEntryNumber + ELines - 1
+		EEntryTable.Rows(EEntryTable.TotalEntryNumber).StartI8xxx = 8000 + EEntryTable.TotalLinesNumber
+		EEntryTable.Rows(EEntryTable.TotalEntryNumber).EndI8xxx = 8000 + EEntryTable.TotalLinesNumber + ELines - 1
 		' Example: the first row, index 0, with 3 lines gets StartAddress 13569 and EndAddress
 		' 13571.
-		EEntryTable.Rows(EEntryTable.TotalEntryNumber).StartAddress = 13569 + EEntryTable.TotalEntryNumber
-		EEntryTable.Rows(EEntryTable.TotalEntryNumber).EndAddress = 13569 + EEntryTable.TotalEntryNumber + ELines - 1
+		EEntryTable.Rows(EEntryTable.TotalEntryNumber).StartAddress = 13569 + EEntryTable.TotalLinesNumber
+		EEntryTable.Rows(EEntryTable.TotalEntryNumber).EndAddress = 13569 + EEntryTable.TotalLinesNumber + ELines - 1
 		EEntryTable.Rows(EEntryTable.TotalEntryNumber).Type = (PContents and &Hf00000) / (2^20)' >> 0x14     Entry type'
 		EEntryTable.TotalLinesNumber = EEntryTable.TotalLinesNumber + ELines
 		EEntryTable.TotalEntryNumber = EEntryTable.TotalEntryNumber + 1
@@ -363,10 +363,10 @@ Module Global_Renamed
 		EEntryTable.Rows(EEntryTable.TotalEntryNumber).Contents = VContents
 		EEntryTable.Rows(EEntryTable.TotalEntryNumber).Channel = MCopy.VelEncChan
 		EEntryTable.Rows(EEntryTable.TotalEntryNumber).Number = EEntryTable.TotalEntryNumber + 1
-		EEntryTable.Rows(EEntryTable.TotalEntryNumber).StartI8xxx = 8000 + EEntryTable.TotalEntryNumber
-		EEntryTable.Rows(EEntryTable.TotalEntryNumber).EndI8xxx = 8000 + EEntryTable.TotalEntryNumber + ELines - 1
-		EEntryTable.Rows(EEntryTable.TotalEntryNumber).StartAddress = 13569 + EEntryTable.TotalEntryNumber
-		EEntryTable.Rows(EEntryTable.TotalEntryNumber).EndAddress = 13569 + EEntryTable.TotalEntryNumber + ELines - 1
+		EEntryTable.Rows(EEntryTable.TotalEntryNumber).StartI8xxx = 8000 + EEntryTable.TotalLinesNumber
+		EEntryTable.Rows(EEntryTable.TotalEntryNumber).EndI8xxx = 8000 + EEntryTable.TotalLinesNumber + ELines - 1
+		EEntryTable.Rows(EEntryTable.TotalEntryNumber).StartAddress = 13569 + EEntryTable.TotalLinesNumber
+		EEntryTable.Rows(EEntryTable.TotalEntryNumber).EndAddress = 13569 + EEntryTable.TotalLinesNumber + ELines - 1
 		EEntryTable.Rows(EEntryTable.TotalEntryNumber).Type = (VContents and &Hf00000) / (2^20)' >> 0x14     Entry type'
 		EEntryTable.TotalLinesNumber = EEntryTable.TotalLinesNumber + ELines
 		EEntryTable.TotalEntryNumber = EEntryTable.TotalEntryNumber + 1
@@ -376,10 +376,15 @@ Module Global_Renamed
 	''' <summary>
 	''' Resizes an existing entry in place. The change ELines - PreviousLine moves this entry's end,
 	''' and the start and end of every later row; growing from 1 to 3 lines shifts them by 2. The
-	''' loop starts at the 1-based link, which is the 0-based index of the next row.
+	''' loop starts at the 1-based link, which is the 0-based index of the next row. An entry shared
+	''' with the position link is left to it when the channels differ, and a new one is appended.
 	''' </summary>
 	Sub ShiftVelEntry(ByVal MCopy As Motor,ByVal MNum As Integer,ByVal ELines As Integer,ByVal VContents As Integer)
 		
+		If EMotorFbEntryTable.Rows(MNum-1).VelocityFeedbackEntry = EMotorFbEntryTable.Rows(MNum-1).PositionFeedbackEntry And MCopy.VelEncChan <> MCopy.PosEncChan Then
+			AddVelEntry(MCopy,MNum,ELines,VContents)
+			Exit Sub
+		End If
 		Dim PreviousLine As Integer  'Previous number of lines
 		Dim I As Integer
 		PreviousLine = EEntryTable.Rows(EMotorFbEntryTable.Rows(MNum-1).VelocityFeedbackEntry - 1).Lines
