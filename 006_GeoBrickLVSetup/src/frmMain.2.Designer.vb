@@ -837,74 +837,74 @@ Partial Class frmMain
 		'DotLine2
 		'
 		Me.DotLine2.BackColor = System.Drawing.Color.White
-		Me.DotLine2.Location = New System.Drawing.Point(420, 670)
+		Me.DotLine2.Location = New System.Drawing.Point(28, 45)
 		Me.DotLine2.Name = "DotLine2"
-		Me.DotLine2.Size = New System.Drawing.Size(20, 1)
+		Me.DotLine2.Size = New System.Drawing.Size(1, 1)
 		Me.DotLine2.TabIndex = 0
 		'
 		'DotLine1
 		'
 		Me.DotLine1.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
-		Me.DotLine1.Location = New System.Drawing.Point(30, 670)
+		Me.DotLine1.Location = New System.Drawing.Point(2, 45)
 		Me.DotLine1.Name = "DotLine1"
-		Me.DotLine1.Size = New System.Drawing.Size(20, 1)
+		Me.DotLine1.Size = New System.Drawing.Size(1, 1)
 		Me.DotLine1.TabIndex = 1
 		'
 		'LineV4
 		'
 		Me.LineV4.BackColor = System.Drawing.Color.White
-		Me.LineV4.Location = New System.Drawing.Point(360, 360)
+		Me.LineV4.Location = New System.Drawing.Point(24, 24)
 		Me.LineV4.Name = "LineV4"
-		Me.LineV4.Size = New System.Drawing.Size(1, 240)
+		Me.LineV4.Size = New System.Drawing.Size(1, 16)
 		Me.LineV4.TabIndex = 2
 		'
 		'LineV3
 		'
 		Me.LineV3.BackColor = System.Drawing.Color.White
-		Me.LineV3.Location = New System.Drawing.Point(360, 120)
+		Me.LineV3.Location = New System.Drawing.Point(24, 8)
 		Me.LineV3.Name = "LineV3"
-		Me.LineV3.Size = New System.Drawing.Size(1, 240)
+		Me.LineV3.Size = New System.Drawing.Size(1, 16)
 		Me.LineV3.TabIndex = 3
 		'
 		'LineV2
 		'
 		Me.LineV2.BackColor = System.Drawing.Color.White
-		Me.LineV2.Location = New System.Drawing.Point(120, 360)
+		Me.LineV2.Location = New System.Drawing.Point(8, 24)
 		Me.LineV2.Name = "LineV2"
-		Me.LineV2.Size = New System.Drawing.Size(1, 240)
+		Me.LineV2.Size = New System.Drawing.Size(1, 16)
 		Me.LineV2.TabIndex = 4
 		'
 		'LineV1
 		'
 		Me.LineV1.BackColor = System.Drawing.Color.White
-		Me.LineV1.Location = New System.Drawing.Point(120, 120)
+		Me.LineV1.Location = New System.Drawing.Point(8, 8)
 		Me.LineV1.Name = "LineV1"
-		Me.LineV1.Size = New System.Drawing.Size(1, 240)
+		Me.LineV1.Size = New System.Drawing.Size(1, 16)
 		Me.LineV1.TabIndex = 5
 		'
 		'LineH1
 		'
 		Me.LineH1.BackColor = System.Drawing.Color.White
-		Me.LineH1.Location = New System.Drawing.Point(120, 120)
+		Me.LineH1.Location = New System.Drawing.Point(8, 8)
 		Me.LineH1.Name = "LineH1"
-		Me.LineH1.Size = New System.Drawing.Size(240, 1)
+		Me.LineH1.Size = New System.Drawing.Size(16, 1)
 		Me.LineH1.TabIndex = 6
 		'
 		'LineH3
 		'
 		Me.LineH3.BackColor = System.Drawing.Color.White
-		Me.LineH3.Location = New System.Drawing.Point(120, 600)
+		Me.LineH3.Location = New System.Drawing.Point(8, 40)
 		Me.LineH3.Name = "LineH3"
-		Me.LineH3.Size = New System.Drawing.Size(240, 1)
+		Me.LineH3.Size = New System.Drawing.Size(16, 1)
 		Me.LineH3.TabIndex = 7
 		Me.LineH3.UseCompatibleTextRendering = True
 		'
 		'LineH2
 		'
 		Me.LineH2.BackColor = System.Drawing.Color.White
-		Me.LineH2.Location = New System.Drawing.Point(120, 360)
+		Me.LineH2.Location = New System.Drawing.Point(8, 24)
 		Me.LineH2.Name = "LineH2"
-		Me.LineH2.Size = New System.Drawing.Size(240, 1)
+		Me.LineH2.Size = New System.Drawing.Size(16, 1)
 		Me.LineH2.TabIndex = 8
 		'
 		'HeartBTimer
@@ -1487,9 +1487,9 @@ Partial Class frmMain
 		Me.Controls.Add(Me.ControllerFrame)
 		Me.Controls.Add(Me.NoteLabel)
 		Me.Controls.Add(Me.InstrLabel)
+		Me.Controls.Add(Me.FrameSevenSeg)
 		Me.Controls.Add(Me.ControllerImage)
 		Me.Controls.Add(Me.MainMenu1)
-		Me.Controls.Add(Me.FrameSevenSeg)
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 		Me.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
