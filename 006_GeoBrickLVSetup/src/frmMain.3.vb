@@ -349,16 +349,18 @@ Critical_Error:
                     If Counter1 < 5 Then
                         Call PmacDoc.GetResponseEx(Pmac, "rx:" & 491520 + (Counter1 - 1) * 8, True, Resp, Status)
                     Else
-                        ' Axes 5 to 8 use the second base but keep the offset of their axis
-                        ' number, e.g. axis 5 reads 491776 + 32 = 491808.
-                        Call PmacDoc.GetResponseEx(Pmac, "rx:" & 491776 + (Counter1 - 1) * 8, True, Resp, Status)
+                        ' Axes 5 to 8 use the second base and restart the offset, e.g. axis 5
+                        ' reads 491776, its Ix25.
+                        Call PmacDoc.GetResponseEx(Pmac, "rx:" & 491776 + (Counter1 - 5) * 8, True, Resp, Status)
                     End If
                     ' Keeps only bit 15 of the reply; dividing by the same mask yields 0 or 1. A
                     ' non-numeric reply makes CInt throw and ends the program through the handler.
                     BrickDrive.AmpCode(Counter1) = (CInt(Resp) And &H8000) / &H8000
+                    If BrickDrive.AmpCode(Counter1) = 1 Then AmpFltDisplay(Counter1, BrickDrive.AmpCode(Counter1))
                     ' New faults are only gathered while Clear Fault is disabled and no fault box
-                    ' is pending, so one fault is not reported on every tick.
-                    If BrickDrive.AmpCode(Counter1) = 1 And ClearFault.Enabled = False And AmpErrorMsgBoxCounter = 0 Then
+                    ' is pending, so one fault is not reported on every tick. While a modal box has
+                    ' the form disabled, Clear Fault reads disabled too, so none is gathered then.
+                    If BrickDrive.AmpCode(Counter1) = 1 And ClearFault.Enabled = False And Me.Enabled And AmpErrorMsgBoxCounter = 0 Then
                         ActiveAmpList = ActiveAmpList + "Axis" + CStr(Counter1) + ","
                         ActiveAmpCount = True
                     End If
@@ -370,7 +372,8 @@ Critical_Error:
                 For Counter1 = 1 To 4
                     Call PmacDoc.GetResponseEx(Pmac, "rx:" & 491520 + (Counter1 - 1) * 8, True, Resp, Status)
                     BrickDrive.AmpCode(Counter1) = (CInt(Resp) And &H8000) / &H8000
-                    If BrickDrive.AmpCode(Counter1) = 1 And ClearFault.Enabled = False And AmpErrorMsgBoxCounter = 0 Then
+                    If BrickDrive.AmpCode(Counter1) = 1 Then AmpFltDisplay(Counter1, BrickDrive.AmpCode(Counter1))
+                    If BrickDrive.AmpCode(Counter1) = 1 And ClearFault.Enabled = False And Me.Enabled And AmpErrorMsgBoxCounter = 0 Then
                         ActiveAmpList = ActiveAmpList + "Axis" + CStr(Counter1) + ","
                         ActiveAmpCount = True
                     End If
