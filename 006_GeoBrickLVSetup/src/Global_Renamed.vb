@@ -648,9 +648,10 @@ Module Global_Renamed
 		FOURAXES = 2
 	End Enum
 
-	'Motor types, as MotorInfoForm's type list numbers them (Motor.MotorType)
+	'Motor types, as MotorInfoForm's type list numbers them (Motor.MotorType). ACINDUCTION is the
+	'type whose amplifier words SaveCommand writes as "cd", and Clear Fault writes them back so.
 	Public Enum MotorClass
-		ACINDUCTION = 1
+		ACINDUCTION = 5
 	End Enum
 
 
