@@ -259,7 +259,7 @@ namespace PCOMMSERVERLib
             {
                 if (bufferOpen)
                 {
-                    if (Word(line, ref at, "CLOSE")) bufferOpen = false;
+                    if (Word(line, ref at, "CLOSE") || Word(line, ref at, "CLS")) bufferOpen = false;
                     else if (!Word(line, ref at, "CLEAR")) return true;
                 }
                 else
@@ -301,7 +301,7 @@ namespace PCOMMSERVERLib
                 bufferOpen = true;
                 return true;
             }
-            if (Word(s, ref at, "CLOSE") || Word(s, ref at, "CLEAR")) return true;
+            if (Word(s, ref at, "CLOSE") || Word(s, ref at, "CLS") || Word(s, ref at, "CLEAR")) return true;
             if (Word(s, ref at, "W")) return Memory(s, ref at, true, answer, eol);
             if (Word(s, ref at, "R")) return Memory(s, ref at, false, answer, eol);
             return false;
