@@ -231,8 +231,8 @@ PhaseFreqHandler:
                         YY.HallsControl.HallAdr = "X:" & 491520 + 8 * (MotorSpec(Index + 1).ComEncChan - 1)
                         YY.HallsControl.Ix81val = 491520 + 8 * (MotorSpec(Index + 1).ComEncChan - 1)
                     ElseIf AmplifierType = AmplifierClass.EIGHTAXES Then
-                        ' For channel 5, HallAdr becomes X:491808 while Ix81val becomes 491776.
-                        YY.HallsControl.HallAdr = "X:" & 491776 + 8 * (MotorSpec(Index + 1).ComEncChan - 1)
+                        ' The second block of channels starts at 491776 for channel 5.
+                        YY.HallsControl.HallAdr = "X:" & 491776 + 8 * (MotorSpec(Index + 1).ComEncChan - 5)
                         YY.HallsControl.Ix81val = 491776 + 8 * (MotorSpec(Index + 1).ComEncChan - 5)
                     End If
                     YY.Show()
