@@ -1,0 +1,119 @@
+Imports System.Linq
+Imports System.Reflection
+''' <summary>
+''' Phasing and PID from the program's start. The start file gives the phasing motion (P6003 = 100
+''' counts) and the open-loop test's samples: ±2850 bits of current, 11 samples up and 9 down, and
+''' a speed rising by step a sample for 10 samples (Ixx08 = Ixx09 = 96; the start's 9.04 kHz clocks
+''' give I10 = 1856000, so a step of 500 is 0.74 counts/ms and gives a bandwidth of 10 Hz).
+''' </summary>
+<TestFixture> Public Class PhasingTests
+	Private Shared Function Samples(ByVal [step] As Integer) As String
+		Dim current As New List(Of String), speed As New List(Of String)
+		For k As Integer = 0 To 39
+			Dim up As Boolean = k Mod 20 <= 10
+			current.Add(If(up, 729600, -729600))
+			speed.Add([step] * If(up, k Mod 20, 20 - k Mod 20))
+		Next
+		Return "GATHER 0 = " & String.Join(",", current) & vbLf & "GATHER 1 = " & String.Join(",", speed) & vbLf
+	End Function
+
+	Private Shared Function I(ByVal n As Integer) As Integer
+		Dim value As Integer
+		PmacDoc.GetIVariableLong(Pmac, n, 0, value)
+		Return value
+	End Function
+
+	''' <summary>Moves the slider to value and lets the mouse go, as the user does.</summary>
+	Private Shared Sub MoveSlider(ByVal p As frmPhasingPID, ByVal value As Integer)
+		p.Slider1.Value = value
+		GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p.Slider1.Controls(0), {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+	End Sub
+
+	''' <summary>
+	''' Clicks the motor's Phasing and PID button as the voltage test leaves it, runs the test in the
+	''' form, hands the form to tune and then clicks Continue (or closes the form when Continue is
+	''' off). A motor given after is phased by Halls, and after gets the main form.
+	''' </summary>
+	Private Shared Function RunTest(ByVal motor As Integer, ByVal start As String, ByVal tune As Action(Of frmPhasingPID), Optional ByVal after As Action(Of frmMain) = Nothing) As MsgBoxAnswerer
+		Return ProgramRun.Run("I" & motor & "08=96 I" & motor & "09=96 P6003=100 " & start, Sub(f)
+			MotorSpec(motor).MotorType = 0
+			MotorSpec(motor).PowerOnPhasing = If(after Is Nothing, 1, 3)
+			f.PhasingPIDCommand(motor - 1).Enabled = True
+			Dim failure As Exception = Nothing
+			Dim drive As New Timer With {.Interval = 100}
+			AddHandler drive.Tick, Sub()
+				Dim p As frmPhasingPID = Application.OpenForms.OfType(Of frmPhasingPID).FirstOrDefault()
+				If p Is Nothing OrElse Not p.Visible Then Return
+				drive.Stop()
+				Try
+					p.TestCommand.PerformClick()
+					tune(p)
+				Catch e As Exception
+					failure = e
+				End Try
+				p.OKCommand.PerformClick()
+				If p.Visible Then p.Close()
+			End Sub
+			drive.Start()
+			f.PhasingPIDCommand(motor - 1).PerformClick()
+			drive.Dispose()
+			If failure IsNot Nothing Then Throw failure
+			If after IsNot Nothing Then after(f)
+		End Sub)
+	End Function
+
+	<Test> Public Sub TheTestChartsTheResponseAndTheSliderAndHallsSetTheMotor()
+		Dim firstGains(1), shown(2) As Double
+		Dim noHalls As Integer = -1
+		Dim halls As String = ""
+		' Motor 5's Halls come in on channel 5, the first of the second block (X:$78100).
+		RunTest(5, "I530=2000 I531=1280 I533=0 I535=0 I532=0 wx$78100,$700000 wx$2B4,250" & vbLf & Samples(500), Sub(p)
+			p.ChFX.ThisSerie = 1
+			shown = {p.ChFX.Value(5), p.ChFX.Value(15), p.Slider1.Value}
+			firstGains = {I(530), I(531)}
+			MoveSlider(p, 12)
+		End Sub, Sub(f)
+			Dim form As frmHallsUVW = Application.OpenForms.OfType(Of frmHallsUVW).Single()
+			Dim setCommand As Button = CType(form.HallsControl.GetOcx(), Control).Controls.OfType(Of Button).Single()
+			setCommand.PerformClick()
+			noHalls = I(581)
+			PmacDoc.GetResponseEx(Pmac, "wx$78100,$500000", False, "", 0)
+			setCommand.PerformClick()
+			halls = I(581) & " " & I(591) & " " & I(575)
+			form.Close()
+		End Sub)
+		Assert.That(shown, Iz.EqualTo({3.678, 3.678, 10}).Within(0.001))
+		Assert.That(firstGains, Iz.EqualTo({12288, 33119}).Within(1))
+		Assert.That({I(530), I(531), I(533), I(535), I(532)}, Iz.EqualTo({17665, 27623, 0, 0, 0}).Within(1))
+		Assert.That(MotorSpec(5).Step4Finish)
+		Assert.That(noHalls, Iz.EqualTo(0), "UVW 111 is no Hall state")
+		Assert.That(halls, Iz.EqualTo("491776 " & &H940000 & " 333"))
+	End Sub
+
+	<Test> Public Sub GainsChangedOnTheControllerStayUntilTheSliderWithIntegralAndFeedForward()
+		Dim kept(1), tuned(4) As Integer
+		RunTest(1, "I130=5000 I131=1280 I133=0 I135=0 I132=0" & vbLf & Samples(500), Sub(p)
+			kept = {I(130), I(131)}
+			p.IGCheck.Checked = True
+			p.FFCheck.Checked = True
+			MoveSlider(p, 12)
+			tuned = {I(130), I(131), I(133), I(135), I(132)}
+			' The form is kept between runs, and so are its boxes.
+			p.IGCheck.Checked = False
+			p.FFCheck.Checked = False
+		End Sub)
+		Assert.That(kept, Iz.EqualTo({5000, 33119}).Within(1))
+		Assert.That(tuned, Iz.EqualTo({46281, 11861, 24035, 175554, 11861}).Within(2))
+	End Sub
+
+	<Test> Public Sub ABandwidthBelowThreeHertzWritesNothing()
+		Dim moveAllowed As Boolean = True
+		Dim boxes = RunTest(1, "I130=7 I131=7 I133=7 I135=7 I132=7" & vbLf & Samples(25), Sub(p)
+			MoveSlider(p, 2)
+			moveAllowed = p.MoveCommand.Enabled
+		End Sub)
+		Assert.That(boxes.Seen, Has.Some.StartsWith("Obtained bandwidth is too low!"))
+		Assert.That(moveAllowed, Iz.False)
+		Assert.That({I(130), I(131), I(133), I(135), I(132)}, Iz.EqualTo({7, 7, 7, 7, 7}))
+	End Sub
+End Class
