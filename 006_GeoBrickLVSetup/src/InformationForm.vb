@@ -22,7 +22,7 @@ Friend Class InformationForm
 		Me.Text = "Controller Information"
 	End Sub
 
-	Private Sub InformationForm_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+	Private Sub InformationForm_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load, MyBase.Activated
 		InfoLabel.Text = "Model: " & BrickDrive.ModelNumber & vbCrLf & _
 			"Controller type: " & PmacType & vbCrLf & _
 			"Axes: " & IIf(AmplifierType = AmplifierClass.EIGHTAXES, 8, 4) & vbCrLf & _

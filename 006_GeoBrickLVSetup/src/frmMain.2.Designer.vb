@@ -88,6 +88,7 @@ Partial Class frmMain
 		Me.Label3 = New System.Windows.Forms.Label
 		Me.Label2 = New System.Windows.Forms.Label
 		Me.Label1 = New System.Windows.Forms.Label
+		Me.ModelLabel = New System.Windows.Forms.Label
 		Me.NoteLabel = New System.Windows.Forms.Label
 		Me.InstrLabel = New System.Windows.Forms.Label
 		Me.ControllerImage = New System.Windows.Forms.PictureBox
@@ -1181,6 +1182,7 @@ Partial Class frmMain
 		Me.ControllerFrame.Controls.Add(Me.Label3)
 		Me.ControllerFrame.Controls.Add(Me.Label2)
 		Me.ControllerFrame.Controls.Add(Me.Label1)
+		Me.ControllerFrame.Controls.Add(Me.ModelLabel)
 		Me.ControllerFrame.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.ControllerFrame.ForeColor = System.Drawing.SystemColors.ControlText
 		Me.ControllerFrame.Location = New System.Drawing.Point(8, 27)
@@ -1330,6 +1332,12 @@ Partial Class frmMain
 		Me.Label1.Size = New System.Drawing.Size(153, 17)
 		Me.Label1.TabIndex = 1
 		Me.Label1.Text = "PWM Freq. :"
+		'
+		'ModelLabel
+		'
+		Me.ModelLabel.Location = New System.Drawing.Point(8, 18)
+		Me.ModelLabel.Name = "ModelLabel"
+		Me.ModelLabel.Size = New System.Drawing.Size(153, 17)
 		'
 		'NoteLabel
 		'

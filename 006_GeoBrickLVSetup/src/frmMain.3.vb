@@ -117,6 +117,7 @@ Partial Friend Class frmMain
             Call PmacDoc.GetControlResponseEx(Pmac, 11, Resp, Status)
 
             BrickDrive.ModelNumber = "GEO-Brick Low Voltage"
+            ModelLabel.Text = BrickDrive.ModelNumber
             MotorFrame(0).Visible = True
             MotorFrame(1).Visible = True
             MotorFrame(2).Visible = True

@@ -45,6 +45,7 @@ Partial Class frmMain
     Public WithEvents Label3 As System.Windows.Forms.Label
     Public WithEvents Label2 As System.Windows.Forms.Label
     Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents ModelLabel As System.Windows.Forms.Label
     Public WithEvents ControllerFrame As System.Windows.Forms.GroupBox
     Public WithEvents NoteLabel As System.Windows.Forms.Label
     Public WithEvents InstrLabel As System.Windows.Forms.Label

@@ -64,7 +64,7 @@ JUMP:
             FileClose(1)
         End If
     End Sub
-    Private Sub ModelLabel_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ModelLabel_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ModelLabel.DoubleClick
         InformationForm.Show()
     End Sub
     Private Sub MotorImage_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MotorImage.Click
