@@ -26,7 +26,7 @@ Friend Class frmMotorClone
 
             finished = False
             Index = 1
-            Do While Index < 10 And finished = False
+            Do While Index < 9 And finished = False
                 ' A motor counts as a usable source only when all five of these values are
                 ' nonzero.
                 If (MotorSpec(Index).Resistance <> 0) And (MotorSpec(Index).RatedCurrent <> 0) And (MotorSpec(Index).PeakCurrent <> 0) And (MotorSpec(Index).Voltage <> 0) And (MotorSpec(Index).TimeForPeak <> 0) Then
@@ -38,9 +38,9 @@ Friend Class frmMotorClone
                 Index = Index + 1
             Loop
 
-            ' Index ends at 10 when no motor from 1 to 9 passed the check, so there is nothing to
+            ' finished stays False when no motor from 1 to 8 passed the check, so there is nothing to
             ' clone.
-            If (Index = 10) Then
+            If Not finished Then
                 OKButton.Enabled = False
             Else
                 OKButton.Enabled = True
