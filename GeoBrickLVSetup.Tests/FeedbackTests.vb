@@ -31,7 +31,6 @@
 	End Function
 
 	<Test> Public Sub FeedbackStepWritesChannelsAndCountsForTheMotor()
-		ECT = New ECTBuilder
 		Dim changes As Integer, form As frmFeedback = Nothing
 		Dim boxes = ProgramRun.Run("", Sub(f)
 			MotorInfoDone(f, 3, 0)
@@ -71,7 +70,6 @@
 	' A stepper's three-line entry (type 6) for motor 1, then a one-line entry (type 0) each for
 	' motor 3's position and velocity; read back as the program's start reads the table.
 	<Test> Public Sub TableHoldsStepperAndEncoderEntriesAndReadsBack()
-		ECT = New ECTBuilder
 		ProgramRun.Run("", Sub(f)
 			MotorSpec(1).MotorType = 5
 			ECT.UpdateTables(PmacDoc, MotorSpec(1), 1)

@@ -5,11 +5,6 @@ Imports System.Reflection
 ''' PWM frequency, Options and the information form, each driven from the program's start.
 ''' </summary>
 <TestFixture> Public Class FormsTests
-	' Every start reads the drive's conversion table onto the end of ECT's; a new program starts empty.
-	<SetUp> Public Sub FreshTable()
-		ECT = New ECTBuilder
-	End Sub
-
 	''' <summary>Runs Act once on the first visible open form of type T, from a timer.</summary>
 	Private Shared Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
 		Dim poll As New Timer With {.Interval = 50}

@@ -3,7 +3,7 @@ Imports System.IO
 ''' Runs the program from Sub Main on the controller stand-in: the start file is the shipped
 ''' PmacStart.txt with the test's lines after it, the message boxes get the answers given
 ''' (the start notice gets OK and the 4-axis question No unless answered otherwise), and once
-''' frmMain has loaded, Use runs with the form and then the form is closed.
+''' frmMain has loaded (on a fresh encoder conversion table), Use runs with the form and then the form is closed.
 ''' </summary>
 Friend Module ProgramRun
 	Public ReadOnly StartFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TestStart.txt")
@@ -27,6 +27,7 @@ Friend Module ProgramRun
 		End Sub
 		fMainForm = Nothing
 		LoadFinished = 0
+		ECT = New ECTBuilder
 		poll.Start()
 		Try
 			Main()

@@ -116,7 +116,7 @@ Friend Class frmMotorClone
                 MotorSpec(MotorTo).MotorType = MotorSpec(MotorFrom).MotorType
                 MotorSpec(MotorTo).Ix69 = MotorSpec(MotorFrom).Ix69
                 ' Motors 1 to 4 write to $78014 and motors 5 to 8 write to $78114. For motor 5 the
-                ' digit is "c", and for motor 8 it is "f". Motor types other than 0, 4 and 5 send
+                ' digit is "8", and for motor 8 it is "b". Motor types other than 0, 4 and 5 send
                 ' no register write.
                 If MotorTo < 5 Then
                     If MotorSpec(MotorTo).MotorType = 0 Or MotorSpec(MotorTo).MotorType = 4 Then
@@ -131,11 +131,11 @@ Friend Class frmMotorClone
                     End If
                 Else
                     If MotorSpec(MotorTo).MotorType = 0 Or MotorSpec(MotorTo).MotorType = 4 Then
-                        PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex$(8 + MotorTo - 1) & "ccfe", True, Resp, Status)
-                        PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex$(8 + MotorTo - 1) & "4cfe", True, Resp, Status)
+                        PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex$(8 + MotorTo - 5) & "ccfe", True, Resp, Status)
+                        PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex$(8 + MotorTo - 5) & "4cfe", True, Resp, Status)
                     ElseIf MotorSpec(MotorTo).MotorType = 5 Then
-                        PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex$(8 + MotorTo - 1) & "cdfe", True, Resp, Status)
-                        PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex$(8 + MotorTo - 1) & "4dfe", True, Resp, Status)
+                        PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex$(8 + MotorTo - 5) & "cdfe", True, Resp, Status)
+                        PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex$(8 + MotorTo - 5) & "4dfe", True, Resp, Status)
                     End If
                 End If
 
