@@ -296,6 +296,7 @@ Partial Friend Class frmVoltageTest
 			'Now the test is done and data has to be retrieved
 			PmacDoc.CollectGatherData(Pmac, GDSources, GDSamples, retval)
 			PmacDoc.GetGatherSamples(Pmac, 0, GDdata, retval)
+			PlotGatherData()
 			
 			'Retrieve the data for the average offset in Phase A
 			Sumof200vals = 0

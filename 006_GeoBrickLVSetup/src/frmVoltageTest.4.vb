@@ -475,6 +475,7 @@ Partial Friend Class frmVoltageTest
                     CurLoopClean = True
                     PmacDoc.CollectGatherData(Pmac, GDSources, GDSamples, retval)
                     PmacDoc.GetGatherSamples(Pmac, 0, GDdata, retval)
+                    PlotGatherData()
                     start = 0
                     ' largest starts near the most negative Double, so the first sample always
                     ' replaces it. With no samples, start stays 0.

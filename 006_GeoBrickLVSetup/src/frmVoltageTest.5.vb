@@ -372,6 +372,7 @@ Partial Friend Class frmVoltageTest
                 CurFeedbackClean = False
             End If
 
+            ReadStepSizes()
             MeasuredStepSize = MeasuredComSz
             ComClean = True
             If Math.Abs(MeasuredComSz) > 0 Then
@@ -441,6 +442,7 @@ Partial Friend Class frmVoltageTest
             CurLoopClean = True
             PmacDoc.CollectGatherData(Pmac, GDSources, GDSamples, retval)
             PmacDoc.GetGatherSamples(Pmac, 0, GDdata, retval)
+            PlotGatherData()
 
             Sumof200vals = 0
 

@@ -123,4 +123,48 @@ PMACObjectErrHandler:
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
     End Sub
+
+    ''' <summary>
+    ''' Polls the test PLC while a test waits: P(BasePVarVT+9) goes from 0 to 10 as the PLC finishes
+    ''' each stage, so TestProgress runs to 100 (percent) and ends the wait at 98. Abort ends the wait
+    ''' by setting TestProgress to 100 before its message box, so a wait that is over is not polled.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If ShowStatus And TestProgress < 98 Then
+            PmacDoc.GetResponseEx(Pmac, "P" & CStr(BasePVarVT + 9), True, Buf, Sta)
+            TestProgress = 10 * CDbl(Buf)
+            StatusLabel.Text = "Test in Progress: " & CStr(TestProgress) & "%"
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Draws the gathered phase U current of the test on the chart, in amps: a sample is 256 times
+    ''' the ADC reading, and ADCScaleFactor readings make one amp.
+    ''' </summary>
+    Private Sub PlotGatherData()
+        CFX1.OpenDataEx(ChartfxLib.CfxCod.COD_VALUES, 1, GDSamples)
+        CFX1.ThisSerie = 0
+        For Counter1 = 0 To GDSamples - 1
+            CFX1.Value(Counter1) = GDdata(Counter1) / 256 / ADCScaleFactor
+        Next Counter1
+        CFX1.CloseData(ChartfxLib.CfxCod.COD_VALUES)
+    End Sub
+
+    ''' <summary>
+    ''' The six-step PLC keeps the position after each step in P(BasePVarVT) on; its first step comes
+    ''' again as the seventh, so the six step sizes make one commutation cycle, MeasuredComSz.
+    ''' </summary>
+    Private Sub ReadStepSizes()
+        Dim Position(6) As Integer
+        For Counter1 = 0 To 6
+            PmacDoc.GetResponseEx(Pmac, "P" & CStr(BasePVarVT + Counter1), True, Buf, Sta)
+            Position(Counter1) = CInt(Buf)
+        Next Counter1
+        MeasuredComSz = 0
+        For Counter1 = 0 To 5
+            StepS(Counter1) = Position(Counter1 + 1) - Position(Counter1)
+            StepSizeText(Counter1).Text = CStr(StepS(Counter1))
+            MeasuredComSz = MeasuredComSz + StepS(Counter1)
+        Next Counter1
+    End Sub
 End Class
