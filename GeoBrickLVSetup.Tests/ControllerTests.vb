@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>Saving to the controller, and the amplifier-fault display fed by the heartbeat.</summary>
 <TestFixture> Public Class ControllerTests
 	<TestCase("No", True)>

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Reflection
 ''' <summary>
 ''' What frmMain opens: the project file, motor data and bus voltage, copying a motor, the user
 ''' PWM frequency, Options and the information form, each driven from the program's start.

@@ -1,5 +1,3 @@
-Imports System.Linq
-Imports System.Reflection
 ''' <summary>
 ''' Phasing and PID from the program's start. The start file gives the phasing motion (P6003 = 100
 ''' counts) and the open-loop test's samples: ±2850 bits of current, 11 samples up and 9 down, and

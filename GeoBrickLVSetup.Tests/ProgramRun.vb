@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>
 ''' Runs the program from Sub Main on the controller stand-in: the start file is the shipped
 ''' PmacStart.txt with the test's lines after it, the message boxes get the answers given

@@ -1,6 +1,4 @@
 ' Stand-in for the ChartFX chart control and its enums (outside code that can't be had here): keeps the series values it is given and draws them as lines with axes, grid, title and series legend.
-Imports System.ComponentModel
-
 Namespace ChartfxLib
 
 	' Values as frmVoltageTest passes them in numbers for the names frmPhasingPID uses.

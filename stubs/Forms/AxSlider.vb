@@ -1,6 +1,4 @@
 ' Stand-in for the common-controls slider (outside code that can't be had here): hands its range, value, ticks and events on to a TrackBar.
-Imports System.ComponentModel
-
 Namespace AxMSComctlLib
 
 	''' <summary>What the slider's MouseUpEvent carries.</summary>

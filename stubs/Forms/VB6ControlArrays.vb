@@ -1,6 +1,4 @@
 ' Stand-in for the VB6 compatibility library's control arrays (outside code that can't be had here): keeps the designer's controls by index and raises their events with the control as sender.
-Imports System.ComponentModel
-
 Namespace Microsoft.VisualBasic.Compatibility.VB6
 
 	''' <summary>

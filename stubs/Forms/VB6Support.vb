@@ -1,5 +1,4 @@
 ' Stand-in for the VB6 compatibility library's module functions (outside code that can't be had here): Format, ShowForm and the pixel-to-twip conversions.
-
 Namespace Microsoft.VisualBasic.Compatibility.VB6
 
 	Public Module Support
