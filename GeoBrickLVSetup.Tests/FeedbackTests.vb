@@ -19,12 +19,6 @@
 		Return CType(ax.GetOcx(), Control)
 	End Function
 
-	Private Shared Function IVar(ByVal n As Integer) As Integer
-		Dim v As Integer
-		PmacDoc.GetIVariableLong(Pmac, n, 0, v)
-		Return v
-	End Function
-
 	' The contents of the conversion table entry whose result address is this.
 	Private Shared Function EntryAt(ByVal address As Integer) As Integer
 		Return IVar(8000 + address - 13569)

@@ -49,10 +49,6 @@
 		Return s
 	End Function
 
-	Private Shared Function IVar(ByVal n As Integer) As Integer
-		PmacDoc.GetIVariableLong(Pmac, n, 0, IVar)
-	End Function
-
 	<Test> Public Sub ASavedProjectLoadsBackTheSameMotors()
 		Dim file As String = Path.Combine(Path.GetTempPath(), "FormsTests.sup")
 		IO.File.Delete(file)

@@ -15,12 +15,6 @@
 		Return "GATHER 0 = " & String.Join(",", current) & vbLf & "GATHER 1 = " & String.Join(",", speed) & vbLf
 	End Function
 
-	Private Shared Function I(ByVal n As Integer) As Integer
-		Dim value As Integer
-		PmacDoc.GetIVariableLong(Pmac, n, 0, value)
-		Return value
-	End Function
-
 	''' <summary>Moves the slider to value and lets the mouse go, as the user does.</summary>
 	Private Shared Sub MoveSlider(ByVal p As frmPhasingPID, ByVal value As Integer)
 		p.Slider1.Value = value
@@ -68,21 +62,21 @@
 		RunTest(5, "I530=2000 I531=1280 I533=0 I535=0 I532=0 wx$78100,$700000 wx$2B4,250" & vbLf & Samples(500), Sub(p)
 			p.ChFX.ThisSerie = 1
 			shown = {p.ChFX.Value(5), p.ChFX.Value(15), p.Slider1.Value}
-			firstGains = {I(530), I(531)}
+			firstGains = {IVar(530), IVar(531)}
 			MoveSlider(p, 12)
 		End Sub, Sub(f)
 			Dim form As frmHallsUVW = Application.OpenForms.OfType(Of frmHallsUVW).Single()
 			Dim setCommand As Button = CType(form.HallsControl.GetOcx(), Control).Controls.OfType(Of Button).Single()
 			setCommand.PerformClick()
-			noHalls = I(581)
+			noHalls = IVar(581)
 			PmacDoc.GetResponseEx(Pmac, "wx$78100,$500000", False, "", 0)
 			setCommand.PerformClick()
-			halls = I(581) & " " & I(591) & " " & I(575)
+			halls = IVar(581) & " " & IVar(591) & " " & IVar(575)
 			form.Close()
 		End Sub)
 		Assert.That(shown, Iz.EqualTo({3.678, 3.678, 10}).Within(0.001))
 		Assert.That(firstGains, Iz.EqualTo({12288, 33119}).Within(1))
-		Assert.That({I(530), I(531), I(533), I(535), I(532)}, Iz.EqualTo({17665, 27623, 0, 0, 0}).Within(1))
+		Assert.That({IVar(530), IVar(531), IVar(533), IVar(535), IVar(532)}, Iz.EqualTo({17665, 27623, 0, 0, 0}).Within(1))
 		Assert.That(MotorSpec(5).Step4Finish)
 		Assert.That(noHalls, Iz.EqualTo(0), "UVW 111 is no Hall state")
 		Assert.That(halls, Iz.EqualTo("491776 " & &H940000 & " 333"))
@@ -91,11 +85,11 @@
 	<Test> Public Sub GainsChangedOnTheControllerStayUntilTheSliderWithIntegralAndFeedForward()
 		Dim kept(1), tuned(4) As Integer
 		RunTest(1, "I130=5000 I131=1280 I133=0 I135=0 I132=0" & vbLf & Samples(500), Sub(p)
-			kept = {I(130), I(131)}
+			kept = {IVar(130), IVar(131)}
 			p.IGCheck.Checked = True
 			p.FFCheck.Checked = True
 			MoveSlider(p, 12)
-			tuned = {I(130), I(131), I(133), I(135), I(132)}
+			tuned = {IVar(130), IVar(131), IVar(133), IVar(135), IVar(132)}
 			' The form is kept between runs, and so are its boxes.
 			p.IGCheck.Checked = False
 			p.FFCheck.Checked = False
@@ -112,6 +106,6 @@
 		End Sub)
 		Assert.That(boxes.Seen, Has.Some.StartsWith("Obtained bandwidth is too low!"))
 		Assert.That(moveAllowed, Iz.False)
-		Assert.That({I(130), I(131), I(133), I(135), I(132)}, Iz.EqualTo({7, 7, 7, 7, 7}))
+		Assert.That({IVar(130), IVar(131), IVar(133), IVar(135), IVar(132)}, Iz.EqualTo({7, 7, 7, 7, 7}))
 	End Sub
 End Class

@@ -37,4 +37,9 @@ Friend Module ProgramRun
 		If failure IsNot Nothing Then Throw New Exception("The test's use of the program failed", failure)
 		Return boxes
 	End Function
+
+	''' <summary>The value of I-variable n on the controller.</summary>
+	Public Function IVar(ByVal n As Integer) As Integer
+		PmacDoc.GetIVariableLong(Pmac, n, 0, IVar)
+	End Function
 End Module
