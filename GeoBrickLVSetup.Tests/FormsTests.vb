@@ -188,11 +188,11 @@ Imports System.Reflection
 			Dim d As UserPWMDialog = OpenForm(Of UserPWMDialog)()
 			d.UserPWMText.Text = "12"
 			d.OKButton.PerformClick()
-			shown = f.UsrPWMFreqText.Text
+			shown = f.UsrPWMFreqText.Text & " " & f.ServoFreqCombo.Text & " " & Format(BrickDrive.ServoFreq, "0")
 		End Sub)
-		' (117964.8 / 12 - 6) / 4 = 2456.1; I10 = 640 * (2 * 2456 + 3) * 2 * 3 / 9.
+		' (117964.8 / 12 - 6) / 4 = 2456.1; I10 = 640 * (2 * 2456 + 3) * 2 * 3 / 9; servo 2 * 12000 / 2 / 3 Hz.
 		Assert.That(New Integer() {IVar(7000), IVar(7100), IVar(10)}, Iz.EqualTo(New Integer() {2456, 2456, 2097067}))
-		Assert.That(shown, Iz.EqualTo("12.00"))
+		Assert.That(shown, Iz.EqualTo("12.00 4.00kHz 4000"))
 		Assert.That(boxes.Seen(2), Does.Contain("Phase Frequency<=20k"))
 	End Sub
 

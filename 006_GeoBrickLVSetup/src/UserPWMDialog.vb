@@ -51,7 +51,7 @@ Friend Class UserPWMDialog
                     ' I7001 read from the controller must be below the number of listed entries,
                     ' or setting SelectedIndex throws.
                     fMainForm.PhaseFreqCombo.SelectedIndex = BrickDrive.I7001
-                    BrickDrive.PhaseFreq = BrickDrive.PhaseFreq / (BrickDrive.I7001 + 1)
+                    BrickDrive.PhaseFreq = 2 * BrickDrive.PWMFreq / (BrickDrive.I7001 + 1)
                     'To reflect the PowerBrick default I7002 to Servo Frequency combobox:
                     fMainForm.ServoFreqCombo.Items.Clear()
                     Counter1 = 0
@@ -62,7 +62,7 @@ Friend Class UserPWMDialog
                     End While
 
                     fMainForm.ServoFreqCombo.SelectedIndex = BrickDrive.I7002
-                    BrickDrive.ServoFreq = BrickDrive.ServoFreq / (BrickDrive.I7002 + 1)
+                    BrickDrive.ServoFreq = BrickDrive.PhaseFreq / (BrickDrive.I7002 + 1)
                     ' I7000 1473.06, I7001 0, I7002 3 gives 640 * 2949.12 * 1 * 4 / 9 = 838860.8.
                     BrickDrive.I10 = (640.0 * (2.0 * BrickDrive.I7000 + 3.0) * (BrickDrive.I7001 + 1.0) * (BrickDrive.I7002 + 1.0)) / 9.0 'This formula could avoid the overflow to the PmacI10.
                     PmacDoc.SetIVariableLong(Pmac, 10, BrickDrive.I10)

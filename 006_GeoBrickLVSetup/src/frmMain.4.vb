@@ -92,7 +92,7 @@ Partial Friend Class frmMain
             ' I7001 must be below the number of entries just listed, at most 16. Otherwise
             ' SelectedIndex raises an error, and ErrorExit ends the application.
             PhaseFreqCombo.SelectedIndex = BrickDrive.I7001
-            BrickDrive.PhaseFreq = BrickDrive.PhaseFreq / (BrickDrive.I7001 + 1)
+            BrickDrive.PhaseFreq = 2 * BrickDrive.PWMFreq / (BrickDrive.I7001 + 1)
             ServoFreqCombo.Items.Clear()
             Counter1 = 0
             BrickDrive.ServoFreq = BrickDrive.PhaseFreq
@@ -102,7 +102,7 @@ Partial Friend Class frmMain
                 Counter1 = Counter1 + 1
             Loop
             ServoFreqCombo.SelectedIndex = BrickDrive.I7002
-            BrickDrive.ServoFreq = BrickDrive.ServoFreq / (BrickDrive.I7002 + 1)
+            BrickDrive.ServoFreq = BrickDrive.PhaseFreq / (BrickDrive.I7002 + 1)
             ' Example: I7000 = 6527, I7001 = 0, I7002 = 3 gives 640 * 13057 * 1 * 4 / 9 =
             ' 3713991.1, which CInt rounds to 3713991.
             BrickDrive.I10 = CInt(640.0# * (2.0# * BrickDrive.I7000 + 3.0#) * (BrickDrive.I7001 + 1.0#) * (BrickDrive.I7002 + 1.0#) / 9.0#)

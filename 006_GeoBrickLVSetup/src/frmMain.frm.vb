@@ -178,7 +178,7 @@ JUMP:
                 PmacDoc.SetIVariableLong(Pmac, 7102, BrickDrive.I7002)
             End If
             ServoFreqCombo.SelectedIndex = BrickDrive.I7002
-            BrickDrive.ServoFreq = BrickDrive.ServoFreq / (BrickDrive.I7002 + 1)
+            BrickDrive.ServoFreq = BrickDrive.PhaseFreq / (BrickDrive.I7002 + 1)
             ' I10 is rebuilt from all three clock dividers after I7002 is clamped. For example,
             ' with I7000 = 1, I7001 = 0 and I7002 = 3, 640 * 5 * 1 * 4 / 9 = 1422.2, which CInt
             ' rounds to 1422.
