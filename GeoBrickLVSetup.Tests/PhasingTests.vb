@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' Phasing and PID from the program's start. The start file gives the phasing motion (P6003 = 100
 ''' counts) and the open-loop test's samples: ±2850 bits of current, 11 samples up and 9 down, and
-''' a speed rising by step a sample for 10 samples (Ixx08 = Ixx09 = 96; the start's 9.04 kHz clocks
+''' a speed rising by step a sample for 10 samples (the factory Ixx08 = Ixx09 = 96; the start's 9.04 kHz clocks
 ''' give I10 = 1856000, so a step of 500 is 0.74 counts/ms and gives a bandwidth of 10 Hz).
 ''' </summary>
 <TestFixture> Public Class PhasingTests
@@ -35,7 +35,7 @@ Imports System.Reflection
 	''' off). A motor given after is phased by Halls, and after gets the main form.
 	''' </summary>
 	Private Shared Function RunTest(ByVal motor As Integer, ByVal start As String, ByVal tune As Action(Of frmPhasingPID), Optional ByVal after As Action(Of frmMain) = Nothing) As MsgBoxAnswerer
-		Return ProgramRun.Run("I" & motor & "08=96 I" & motor & "09=96 P6003=100 " & start, Sub(f)
+		Return ProgramRun.Run("P6003=100 " & start, Sub(f)
 			MotorSpec(motor).MotorType = 0
 			MotorSpec(motor).PowerOnPhasing = If(after Is Nothing, 1, 3)
 			f.PhasingPIDCommand(motor - 1).Enabled = True
