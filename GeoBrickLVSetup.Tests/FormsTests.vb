@@ -18,8 +18,12 @@
 		poll.Start()
 	End Sub
 
-	''' <summary>Types FileName into the file dialog once it shows and clicks its Open/Save button.</summary>
+	''' <summary>
+	''' Types FileName into the file dialog once it shows, in FileName's folder (the dialog
+	''' otherwise opens on the desktop folder, which a machine may not have), and clicks its Open/Save button.
+	''' </summary>
 	Private Shared Sub WhenShown(ByVal dialog As FileDialog, ByVal fileName As String)
+		dialog.InitialDirectory = Path.GetDirectoryName(fileName)
 		Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 		Dim poll As New Timer With {.Interval = 50}
 		AddHandler poll.Tick, Sub()
