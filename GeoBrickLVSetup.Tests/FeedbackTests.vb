@@ -19,6 +19,14 @@
 		Return CType(ax.GetOcx(), Control)
 	End Function
 
+	' Clicks the motor's feedback step button and gives back the feedback form it opens.
+	Private Shared Function Opened(ByVal f As frmMain, ByVal index As Integer) As frmFeedback
+		f.FlagCommand(index).PerformClick()
+		For Each open As Form In Application.OpenForms
+			If TypeOf open Is frmFeedback AndAlso open.Visible Then Opened = open
+		Next
+	End Function
+
 	' The contents of the conversion table entry whose result address is this.
 	Private Shared Function EntryAt(ByVal address As Integer) As Integer
 		Return IVar(8000 + address - 13569)
@@ -28,10 +36,7 @@
 		Dim changes As Integer, form As frmFeedback = Nothing
 		Dim boxes = ProgramRun.Run("", Sub(f)
 			MotorInfoDone(f, 3, 0)
-			f.FlagCommand(2).PerformClick()
-			For Each open As Form In Application.OpenForms
-				If TypeOf open Is frmFeedback Then form = open
-			Next
+			form = Opened(f, 2)
 			Assert.That(form.Text, Iz.EqualTo("Feedback Information for Motor # 3"))
 			AddHandler form.PFBInfoControl.Change, Sub() changes += 1
 			Edit(Ocx(form.PFBInfoControl), "#5")
@@ -46,6 +51,18 @@
 			Assert.That(form.IsDisposed, Iz.True)
 			Assert.That(f.FlagCommand(2).Text, Iz.EqualTo("Feedback Step Completed"))
 			Assert.That(f.VoltageTestCommand(2).Enabled, Iz.True)
+			Assert.That(IVar(324), Iz.EqualTo(&H820001))
+			' As a linear motor: 40 counts per mm are kept as 1016 counts per inch; the limits stay enabled.
+			MotorSpec(3).MotorType = 2
+			form = Opened(f, 2)
+			Edit(Ocx(form.ComFBInfoControl), "Linear")
+			Edit(Ocx(form.ComFBInfoControl), "mm")
+			Edit(Ocx(form.ComFBInfoControl), "", "40")
+			form._EnaOption_0.Checked = True
+			form.OKButton.PerformClick()
+			form = Opened(f, 2)
+			Assert.That({form.ComFBInfoControl.InorMM, form.ComFBInfoControl.CountsperUnit, form._EnaOption_0.Checked}, Iz.EqualTo({False, "1016", True}))
+			form.OKButton.PerformClick()
 		End Sub, "No")
 		Assert.That(changes, Iz.EqualTo(1))
 		Assert.That(boxes.Seen(2), Does.StartWith("Invalid Entry: The value you have entered for your counts"))
@@ -55,7 +72,7 @@
 			Assert.That({.ComEncChan, .VelEncChan, .PosEncChan, .CountsPerRev, .PowerOnPhasing}, Iz.EqualTo({3, 2, 5, 4000, 1}))
 		End With
 		Assert.That({IVar(301), IVar(383), IVar(381), IVar(324), IVar(380), IVar(373), IVar(374), IVar(7030)}, _
-			Iz.EqualTo({1, &H78011, 0, &H820001, 6, 1600, 60, 7}))
+			Iz.EqualTo({1, &H78011, 0, &H800001, 6, 1600, 60, 7}))
 		Assert.That(EntryAt(IVar(303)), Iz.EqualTo(&H78100))
 		Assert.That(EntryAt(IVar(304)), Iz.EqualTo(&H78008))
 		Assert.That(EntryAt(IVar(403)), Iz.EqualTo(&H78018))

@@ -10,7 +10,7 @@ namespace FeedBackInfoPS
     /// <summary>
     /// The feedback settings of one motor. The left part chooses the encoder channel (1 to 8); the
     /// part to its right, which only a control wide enough shows, holds rotary or linear (LinorRot
-    /// true is linear), mm or inch (InorMM true is inch, only for linear) and the counts per rev, mm
+    /// true is linear), mm or inch (InorMM true is mm, only for linear) and the counts per rev, mm
     /// or inch. Every edit by the user raises Change; WasChanged follows once when the user leaves the
     /// control after editing. Values set through the properties raise neither.
     /// </summary>
@@ -46,8 +46,8 @@ namespace FeedBackInfoPS
             linearOption = new RadioButton { Text = "Linear", Bounds = new Rectangle(76, 16, 64, 20) };
             typeFrame.Controls.AddRange(new Control[] { rotaryOption, linearOption });
             unitsFrame = new GroupBox { Text = "Units", Bounds = new Rectangle(128, 42, 145, 40) };
-            mmOption = new RadioButton { Text = "mm", Checked = true, Bounds = new Rectangle(8, 16, 64, 20) };
-            inchOption = new RadioButton { Text = "inch", Bounds = new Rectangle(76, 16, 64, 20) };
+            mmOption = new RadioButton { Text = "mm", Bounds = new Rectangle(8, 16, 64, 20) };
+            inchOption = new RadioButton { Text = "inch", Checked = true, Bounds = new Rectangle(76, 16, 64, 20) };
             unitsFrame.Controls.AddRange(new Control[] { mmOption, inchOption });
             countsLabel = new Label { Bounds = new Rectangle(130, 86, 143, 16) };
             countsText = new TextBox { Bounds = new Rectangle(130, 103, 143, 20) };
@@ -94,8 +94,8 @@ namespace FeedBackInfoPS
 
         public bool InorMM
         {
-            get { return inchOption.Checked; }
-            set { ShowValue(() => { inchOption.Checked = value; mmOption.Checked = !value; }); }
+            get { return mmOption.Checked; }
+            set { ShowValue(() => { mmOption.Checked = value; inchOption.Checked = !value; }); }
         }
 
         public string CountsperUnit

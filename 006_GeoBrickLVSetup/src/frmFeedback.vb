@@ -58,8 +58,8 @@ Friend Class frmFeedback
 					If MotorSpec(ComFBInfoControl.MotorNo).FBInorMM = 0 Then
 						MotorSpec(ComFBInfoControl.MotorNo).CountsPerUnit = CInt(ComFBInfoControl.CountsperUnit)
 					Else
-						' Inch entries are stored as counts per mm, so 1000 counts per inch
-						' becomes 25400. FBInorMM is then reset so CountsPerUnit is always per mm.
+						' Millimetre entries are stored as counts per inch, so 40 counts per mm
+						' becomes 1016. FBInorMM is then reset so CountsPerUnit is always per inch.
 						MotorSpec(ComFBInfoControl.MotorNo).CountsPerUnit = CInt(CDbl(ComFBInfoControl.CountsperUnit) * 25.4)
 						MotorSpec(ComFBInfoControl.MotorNo).FBInorMM = 0
 					End If
@@ -69,6 +69,7 @@ Friend Class frmFeedback
 					MotorSpec(ComFBInfoControl.MotorNo).CountsPerRev = CInt(ComFBInfoControl.CountsperUnit)
 				End If
 				
+				MotorSpec(ComFBInfoControl.MotorNo).Limits = EnaOption.Item(0).Checked
 				If EnaOption.Item(0).Checked = True Then
 					' The I-variable number is 100 × motor + 24, so motor 3 writes to 324.
 					PmacDoc.SetIVariableLong(Pmac, (100 * ComFBInfoControl.MotorNo + 24), &H800001)

@@ -252,7 +252,7 @@ Partial Friend Class frmMain
         ECT.InitializeTable(PmacDoc)
 
         For Counter1 = 1 To 8
-            If AmplifierType = AmplifierClass.EIGHTAXES Or Counter1 < 4 Then
+            If AmplifierType = AmplifierClass.EIGHTAXES Or Counter1 < 5 Then
                 ' Feedback entries are 1-based; a channel of 0 falls back to the motor's own
                 ' number.
                 If ECT.EEntryTable.Rows(ECT.EMotorFbEntryTable.Rows(Counter1 - 1).VelocityFeedbackEntry - 1).Channel = 0 Then
