@@ -106,6 +106,25 @@
 		Assert.That(Controller("P6008"), Iz.EqualTo("0"))
 	End Sub
 
+	''' <summary>
+	''' A brush motor whose current peaks at sample 595 of 600: the window of ten samples from the
+	''' peak ends with the record, so R is taken from the mean of samples 595 to 599 (593000).
+	''' </summary>
+	<Test> Public Sub BrushTestAveragesTheSamplesFromAPeakNearTheEnd()
+		Dim samples As New List(Of String), shown As String = ""
+		For i As Integer = 0 To 599
+			samples.Add(CStr(1000 * Math.Min(i, 1190 - i)))
+		Next
+		Dim boxes = ProgramRun.Run(SixStepEnd & vbLf & "GATHER 0 = " & String.Join(",", samples), Sub(f)
+			Dim test = OpenTest(f, 4, "12", "100")
+			shown = test.KiCText.Text & " " & test.Kp2CText.Text & " " & test.Kp1CText.Text
+			test.Close()
+		End Sub)
+		Assert.That(boxes.Seen(3), Does.StartWith("Voltage Test Successfully Finished."))
+		' R = 12 V / (593000 / 256 / (32767 / 33.7)) = 5.037 ohm; the current crosses 2/3 of the mean at sample 397.
+		Assert.That(shown, Iz.EqualTo("0.0015228 2.4533645 2.0000000"))
+	End Sub
+
 	<Test> Public Sub EmptyTimeOrVoltageAboveTheBusIsRefusedBeforeAnythingIsSent()
 		Dim boxes = ProgramRun.Run(SixStepEnd & Gather(), Sub(f)
 			Dim test = OpenTest(f, 0, "3", "")

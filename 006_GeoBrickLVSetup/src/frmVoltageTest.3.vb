@@ -241,7 +241,7 @@ Partial Friend Class frmVoltageTest
 			System.Windows.Forms.Application.DoEvents()
 		Loop 
 		
-		If TimeOut < Timer Then
+		If TimeOut <= Timer Then
 			MsgBox("Test Timed out. Please try the Test again.", MsgBoxStyle.OKOnly, "Timed Out")
 			TestAborted = True
 			ShowStatus = False

@@ -349,7 +349,7 @@ Partial Friend Class frmVoltageTest
                 While TestProgress < 98 And TimeOut > VB.Timer
                     System.Windows.Forms.Application.DoEvents()
                 End While
-                If TimeOut < VB.Timer Then
+                If TimeOut <= VB.Timer Then
                     MsgBox("Test Timed out. Please try the Test again.", MsgBoxStyle.OKOnly, "Timed Out")
                     TestAborted = True
                     ShowStatus = False
@@ -463,7 +463,7 @@ Partial Friend Class frmVoltageTest
                     ' The motor is killed after the wait whether or not the wait timed out.
                     PmacDoc.GetResponseEx(Pmac, "#" & CStr(MotorNo) & "k", True, Buf, Sta)
                     Timer1.Enabled = False
-                    If TimeOut < VB.Timer Then
+                    If TimeOut <= VB.Timer Then
                         MsgBox("Test Timed out. Please try the Test again.", MsgBoxStyle.OKOnly, "Timed Out")
                         TestAborted = True
                         ShowStatus = False
@@ -495,7 +495,7 @@ Partial Friend Class frmVoltageTest
                     ' Counter2 is reused here. Its I5-based value was only needed for the earlier
                     ' prompt.
                     Sumof200vals = 0
-                    For Counter2 = first To [stop]
+                    For Counter2 = first To [stop] - 1
                         Sumof200vals = Sumof200vals + GDdata(Counter2)
                     Next
                     AveragePeak = Sumof200vals / count
