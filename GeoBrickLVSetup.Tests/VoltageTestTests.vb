@@ -6,10 +6,11 @@
 <TestFixture> Public Class VoltageTestTests
 	Private Const SixStepEnd As String = "P6009=10 P6010=20 P6011=-10 P6012=-900 P6013=700" & vbLf & "P6000=0 P6001=680 P6002=1370 P6003=2050 P6004=2730 P6005=3410 P6006=4096"
 
-	Private Shared Function Gather() As String
+	''' <summary>The start file's line of 600 gathered samples, sample i given by the function (the rise to sample 19 when none is given).</summary>
+	Private Shared Function Gather(Optional ByVal sample As Func(Of Integer, Integer) = Nothing) As String
 		Dim samples As New List(Of String)
 		For i As Integer = 0 To 599
-			samples.Add(CStr(If(i < 19, 30000 * i, 1000000)))
+			samples.Add(CStr(If(sample Is Nothing, If(i < 19, 30000 * i, 1000000), sample(i))))
 		Next
 		Return vbLf & "GATHER 0 = " & String.Join(",", samples)
 	End Function
@@ -111,11 +112,8 @@
 	''' peak ends with the record, so R is taken from the mean of samples 595 to 599 (593000).
 	''' </summary>
 	<Test> Public Sub BrushTestAveragesTheSamplesFromAPeakNearTheEnd()
-		Dim samples As New List(Of String), shown As String = ""
-		For i As Integer = 0 To 599
-			samples.Add(CStr(1000 * Math.Min(i, 1190 - i)))
-		Next
-		Dim boxes = ProgramRun.Run(SixStepEnd & vbLf & "GATHER 0 = " & String.Join(",", samples), Sub(f)
+		Dim shown As String = ""
+		Dim boxes = ProgramRun.Run(SixStepEnd & Gather(Function(i) 1000 * Math.Min(i, 1190 - i)), Sub(f)
 			Dim test = OpenTest(f, 4, "12", "100")
 			shown = test.KiCText.Text & " " & test.Kp2CText.Text & " " & test.Kp1CText.Text
 			test.Close()
