@@ -82,6 +82,23 @@
 		Assert.That(loaded, Iz.EqualTo(saved))
 	End Sub
 
+	<Test> Public Sub AShortProjectFileIsReportedAndASaveStillWorks()
+		Dim shortFile As String = Path.Combine(Path.GetTempPath(), "FormsTestsShort.sup")
+		Dim file As String = Path.Combine(Path.GetTempPath(), "FormsTests.sup")
+		IO.File.WriteAllText(shortFile, "short")
+		IO.File.Delete(file)
+		Dim boxes = ProgramRun.Run("", Sub(f)
+			WhenShown(f.dlgCommonDialogOpen, shortFile)
+			f.mnuLoadProject.PerformClick()
+			WhenShown(f.dlgCommonDialogSave, file)
+			f.mnuSaveProject.PerformClick()
+		End Sub)
+		Assert.That(boxes.Seen(3), Does.StartWith("Error.: An error has occured in loading"))
+		Assert.That(IO.File.Exists(file))
+		IO.File.Delete(shortFile)
+		IO.File.Delete(file)
+	End Sub
+
 	<Test> Public Sub ClickingMotorThreesImageOpensItsFormAndItsOKStoresMotorThree()
 		Dim title As String = ""
 		ProgramRun.Run("", Sub(f)
@@ -210,14 +227,18 @@
 	End Sub
 
 	<Test> Public Sub OptionsOKStoresTheValues()
-		ProgramRun.Run("", Sub(f)
+		Dim boxes = ProgramRun.Run("", Sub(f)
 			WhenShown(Of frmOptions)(Sub(o)
+				o.BaseMvarText.Text = "99999999999"
+				o.OKButton.PerformClick()
+				o.BaseMvarText.Text = "6000"
 				o.PLC1Text.Text = "12"
 				o.ExpertModeCheck.Checked = True
 				o.OKButton.PerformClick()
 			End Sub)
 			f.mnuOptionsMenu.PerformClick()
 		End Sub)
+		Assert.That(boxes.Seen(2), Does.StartWith("Base M-Varibale not valid!"))
 		Assert.That(BrickDrive.PLCNo1, Iz.EqualTo(12))
 		Assert.That(BrickDrive.ExpertMode, Iz.True)
 	End Sub

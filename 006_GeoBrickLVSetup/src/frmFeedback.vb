@@ -24,7 +24,7 @@ Friend Class frmFeedback
 		If IsNumeric(ComFBInfoControl.CountsperUnit) Then
 			' And binds tighter than Or, so motor type 4 skips the range test and any numeric
 			' count is accepted for it, including zero or negative.
-			If CInt(ComFBInfoControl.CountsperUnit) > 0 And CInt(ComFBInfoControl.CountsperUnit) <= 16777215 Or MotorSpec(ComFBInfoControl.MotorNo).MotorType = 4 Then
+			If Math.Round(CDbl(ComFBInfoControl.CountsperUnit)) > 0 And Math.Round(CDbl(ComFBInfoControl.CountsperUnit)) <= 16777215 Or MotorSpec(ComFBInfoControl.MotorNo).MotorType = 4 Then
 				MotorSpec(ComFBInfoControl.MotorNo).ComEncChan = ComFBInfoControl.EncoderChannel
 				MotorSpec(VFBInfoControl.MotorNo).VelEncChan = VFBInfoControl.EncoderChannel
 				MotorSpec(PFBInfoControl.MotorNo).PosEncChan = PFBInfoControl.EncoderChannel

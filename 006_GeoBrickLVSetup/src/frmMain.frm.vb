@@ -36,12 +36,14 @@ Partial Friend Class frmMain
         End If
         Exit Sub
 JUMP:
+        FileClose(1)
         MsgBox("An error has occured in loading your project file. Please make sure that you have saved your project file with the same model of Geo Brick Drive before loading.", MsgBoxStyle.OkOnly, "Error.")
     End Sub
     Public Sub mnuOptionsMenu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOptionsMenu.Click
         VB6.ShowForm(frmOptions, 1, Me)
     End Sub
     Public Sub mnuSaveProject_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSaveProject.Click
+        On Error GoTo JUMP
         dlgCommonDialogSave.Title = "Save Details about your Controller and Motors."
         dlgCommonDialogSave.Filter = "Setup Project Files (*.sup)|*.sup;|All Files(*.*)|*.*"
         Dim nResponse As System.Windows.Forms.DialogResult
@@ -63,6 +65,10 @@ JUMP:
             End If
             FileClose(1)
         End If
+        Exit Sub
+JUMP:
+        FileClose(1)
+        MsgBox("An error has occured in saving your project file.", MsgBoxStyle.OkOnly, "Error.")
     End Sub
     Private Sub ModelLabel_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ModelLabel.DoubleClick
         InformationForm.Show()

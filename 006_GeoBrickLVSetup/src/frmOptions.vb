@@ -31,35 +31,36 @@ Friend Class frmOptions
 
 
         ' All six fields must pass IsNumeric before any range check. IsNumeric also accepts
-        ' decimals, which CInt rounds to the nearest even integer, so 2.5 is taken as 2.
+        ' decimals, which are rounded to the nearest even integer, so 2.5 is taken as 2. The
+        ' checks round as Doubles, so a value too large for an Integer gets its range message.
         If IsNumeric(BaseMvarText.Text) And IsNumeric(BasePvarText.Text) And IsNumeric(PLC1Text.Text) And IsNumeric(PLC2Text.Text) And IsNumeric(MotionProgText.Text) And IsNumeric(TimerIvarText.Text) Then
 
             ' The checks run in order, and the first failing field gets the message and the focus.
-            If CInt(BaseMvarText.Text) < 0 Or CInt(BaseMvarText.Text) > 8191 Then
+            If Math.Round(CDbl(BaseMvarText.Text)) < 0 Or Math.Round(CDbl(BaseMvarText.Text)) > 8191 Then
 
                 MsgBox("The value you have entered for the Base M-variables is not valid. " & _
                "Please enter a value between 0 and 8191 and try again.", MsgBoxStyle.OkOnly, "Base M-Varibale not valid!")
 
                 BaseMvarText.Focus()
-            ElseIf CInt(BasePvarText.Text) < 0 Or CInt(BasePvarText.Text) > 8191 Then
+            ElseIf Math.Round(CDbl(BasePvarText.Text)) < 0 Or Math.Round(CDbl(BasePvarText.Text)) > 8191 Then
 
                 MsgBox("The value you have entered for the Base P-variables is not valid. " & _
                "Please enter a value between 0 and 8191 and try again.", MsgBoxStyle.OkOnly, "Base P-Varibale not valid!")
 
                 BasePvarText.Focus()
-            ElseIf CInt(PLC1Text.Text) < 0 Or CInt(PLC1Text.Text) > 31 Then
+            ElseIf Math.Round(CDbl(PLC1Text.Text)) < 0 Or Math.Round(CDbl(PLC1Text.Text)) > 31 Then
 
                 MsgBox("The value you have entered for PLC 1 is not valid. " & _
                "Please enter a value between 0 and 31 and try again.", MsgBoxStyle.OkOnly, "PLC 1 not valid!")
 
                 PLC1Text.Focus()
-            ElseIf CInt(PLC2Text.Text) < 0 Or CInt(PLC2Text.Text) > 31 Then
+            ElseIf Math.Round(CDbl(PLC2Text.Text)) < 0 Or Math.Round(CDbl(PLC2Text.Text)) > 31 Then
 
                 MsgBox("The value you have entered for PLC 2 is not valid. " & _
                "Please enter a value between 0 and 31 and try again.", MsgBoxStyle.OkOnly, "PLC 2 not valid!")
 
                 PLC2Text.Focus()
-            ElseIf CInt(MotionProgText.Text) < 1 Or CInt(MotionProgText.Text) > &H7FFF Then
+            ElseIf Math.Round(CDbl(MotionProgText.Text)) < 1 Or Math.Round(CDbl(MotionProgText.Text)) > &H7FFF Then
 
                 MsgBox("The value you have entered for the Motion Program Number is not valid. " & _
                "Please enter a value between 1 and 32767 and try again.", MsgBoxStyle.OkOnly, "Motion Program Number not valid!")
@@ -74,7 +75,7 @@ Friend Class frmOptions
                "Please enter a unique values and try again.", MsgBoxStyle.OkOnly, "PLC 1 and PLC 2 same!")
 
                 PLC2Text.Focus()
-        ElseIf CInt(TimerIvarText.Text) <> 5110 And CInt(TimerIvarText.Text) <> 5111 And CInt(TimerIvarText.Text) <> 5210 And CInt(TimerIvarText.Text) <> 5211 And CInt(TimerIvarText.Text) <> 5310 And CInt(TimerIvarText.Text) <> 5311 And CInt(TimerIvarText.Text) <> 5410 And CInt(TimerIvarText.Text) <> 5411 And CInt(TimerIvarText.Text) <> 5510 And CInt(TimerIvarText.Text) <> 5511 And CInt(TimerIvarText.Text) <> 5610 And CInt(TimerIvarText.Text) <> 5611 And CInt(TimerIvarText.Text) <> 5710 And CInt(TimerIvarText.Text) <> 5711 And CInt(TimerIvarText.Text) <> 5810 And CInt(TimerIvarText.Text) <> 5811 And CInt(TimerIvarText.Text) <> 5910 And CInt(TimerIvarText.Text) <> 5911 And CInt(TimerIvarText.Text) <> 6010 And CInt(TimerIvarText.Text) <> 6011 And CInt(TimerIvarText.Text) <> 6110 And CInt(TimerIvarText.Text) <> 6111 And CInt(TimerIvarText.Text) <> 6210 And CInt(TimerIvarText.Text) <> 6211 And CInt(TimerIvarText.Text) <> 6310 And CInt(TimerIvarText.Text) <> 6311 And CInt(TimerIvarText.Text) <> 6410 And CInt(TimerIvarText.Text) <> 6411 And CInt(TimerIvarText.Text) <> 6510 And CInt(TimerIvarText.Text) <> 6511 And CInt(TimerIvarText.Text) <> 6610 And CInt(TimerIvarText.Text) <> 6611 Then
+        ElseIf Math.Round(CDbl(TimerIvarText.Text)) <> 5110 And Math.Round(CDbl(TimerIvarText.Text)) <> 5111 And Math.Round(CDbl(TimerIvarText.Text)) <> 5210 And Math.Round(CDbl(TimerIvarText.Text)) <> 5211 And Math.Round(CDbl(TimerIvarText.Text)) <> 5310 And Math.Round(CDbl(TimerIvarText.Text)) <> 5311 And Math.Round(CDbl(TimerIvarText.Text)) <> 5410 And Math.Round(CDbl(TimerIvarText.Text)) <> 5411 And Math.Round(CDbl(TimerIvarText.Text)) <> 5510 And Math.Round(CDbl(TimerIvarText.Text)) <> 5511 And Math.Round(CDbl(TimerIvarText.Text)) <> 5610 And Math.Round(CDbl(TimerIvarText.Text)) <> 5611 And Math.Round(CDbl(TimerIvarText.Text)) <> 5710 And Math.Round(CDbl(TimerIvarText.Text)) <> 5711 And Math.Round(CDbl(TimerIvarText.Text)) <> 5810 And Math.Round(CDbl(TimerIvarText.Text)) <> 5811 And Math.Round(CDbl(TimerIvarText.Text)) <> 5910 And Math.Round(CDbl(TimerIvarText.Text)) <> 5911 And Math.Round(CDbl(TimerIvarText.Text)) <> 6010 And Math.Round(CDbl(TimerIvarText.Text)) <> 6011 And Math.Round(CDbl(TimerIvarText.Text)) <> 6110 And Math.Round(CDbl(TimerIvarText.Text)) <> 6111 And Math.Round(CDbl(TimerIvarText.Text)) <> 6210 And Math.Round(CDbl(TimerIvarText.Text)) <> 6211 And Math.Round(CDbl(TimerIvarText.Text)) <> 6310 And Math.Round(CDbl(TimerIvarText.Text)) <> 6311 And Math.Round(CDbl(TimerIvarText.Text)) <> 6410 And Math.Round(CDbl(TimerIvarText.Text)) <> 6411 And Math.Round(CDbl(TimerIvarText.Text)) <> 6510 And Math.Round(CDbl(TimerIvarText.Text)) <> 6511 And Math.Round(CDbl(TimerIvarText.Text)) <> 6610 And Math.Round(CDbl(TimerIvarText.Text)) <> 6611 Then
 
             ' Only numbers of the form x10 or x11 with x from 51 to 66 are accepted, for example
             ' 5110, 5111 up to 6611, which makes 32 values.
