@@ -51,7 +51,7 @@
 		Next
 		Assert.That(armed, Iz.EqualTo(axis > 0))
 		Assert.That(digit, Iz.EqualTo(axisDigit))
-		Assert.That(code, Iz.EqualTo(If(axis > 0, "V1 V2", "")))
+		Assert.That(code, Iz.EqualTo(If(axis > 0, "V3 V4", "")))
 		Assert.That(cleared)
 		Assert.That(word.Trim(), Iz.EqualTo(If(axis > 0, CStr(&HFB4CFE), "0")))
 	End Sub

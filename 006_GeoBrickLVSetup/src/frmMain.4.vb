@@ -22,9 +22,11 @@ Partial Friend Class frmMain
 
                     MsgBox("Please confirm your feedback information to access the Voltage Tests.", MsgBoxStyle.OkOnly, "Information.")
                 Else
-                    ' Answering Yes restores the previous index and returns before anything is
-                    ' written to the controller.
+                    ' Answering Yes restores the previous index, without this handler running for
+                    ' it again, and returns before anything is written to the controller.
+                    RemoveHandler PWMFreqCombo.SelectedIndexChanged, AddressOf PWMFreqCombo_SelectedIndexChanged
                     PWMFreqCombo.SelectedIndex = BrickDrive.OldPWMIndex
+                    AddHandler PWMFreqCombo.SelectedIndexChanged, AddressOf PWMFreqCombo_SelectedIndexChanged
                     Exit Sub
                 End If
             End If
@@ -208,7 +210,9 @@ ErrorExit:
                     Next
                     MsgBox("Please confirm your feedback information to access the Voltage Tests.", MsgBoxStyle.OkOnly, "Information.")
                 Else
+                    RemoveHandler ServoFreqCombo.SelectedIndexChanged, AddressOf ServoFreqCombo_SelectedIndexChanged
                     ServoFreqCombo.SelectedIndex = BrickDrive.OldServoIndex
+                    AddHandler ServoFreqCombo.SelectedIndexChanged, AddressOf ServoFreqCombo_SelectedIndexChanged
                     Exit Sub
                 End If
             End If

@@ -35,11 +35,12 @@ Partial Friend Class frmMain
                 LineH2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
                 LineH3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
 
+            ' Code 1 lights the two right-hand segments, as 4 and 7 do.
             Case 1
-                LineV1.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
-                LineV2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
-                LineV3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
-                LineV4.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
+                LineV1.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
+                LineV2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
+                LineV3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+                LineV4.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
 
                 LineH1.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
                 LineH2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)

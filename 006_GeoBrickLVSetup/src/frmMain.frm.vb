@@ -149,7 +149,9 @@ JUMP:
                     Next
                     MsgBox("Please confirm your feedback information to access the Voltage Tests.", MsgBoxStyle.OkOnly, "Information.")
                 Else
+                    RemoveHandler PhaseFreqCombo.SelectedIndexChanged, AddressOf PhaseFreqCombo_SelectedIndexChanged
                     PhaseFreqCombo.SelectedIndex = BrickDrive.OldPhaseIndex
+                    AddHandler PhaseFreqCombo.SelectedIndexChanged, AddressOf PhaseFreqCombo_SelectedIndexChanged
                     Exit Sub
                 End If
             End If
