@@ -26,9 +26,9 @@
 	''' form, hands the form to tune and then clicks Continue (or closes the form when Continue is
 	''' off). A motor given after is phased by Halls, and after gets the main form.
 	''' </summary>
-	Private Shared Function RunTest(ByVal motor As Integer, ByVal start As String, ByVal tune As Action(Of frmPhasingPID), Optional ByVal after As Action(Of frmMain) = Nothing) As MsgBoxAnswerer
+	Private Shared Function RunTest(ByVal motor As Integer, ByVal start As String, ByVal tune As Action(Of frmPhasingPID), Optional ByVal after As Action(Of frmMain) = Nothing, Optional ByVal type As Short = 0) As MsgBoxAnswerer
 		Return ProgramRun.Run("P6003=100 " & start, Sub(f)
-			MotorSpec(motor).MotorType = 0
+			MotorSpec(motor).MotorType = type
 			MotorSpec(motor).PowerOnPhasing = If(after Is Nothing, 1, 3)
 			f.PhasingPIDCommand(motor - 1).Enabled = True
 			Dim failure As Exception = Nothing
@@ -96,6 +96,55 @@
 		End Sub)
 		Assert.That(kept, Iz.EqualTo({5000, 33119}).Within(1))
 		Assert.That(tuned, Iz.EqualTo({46281, 11861, 24035, 175554, 11861}).Within(2))
+	End Sub
+
+	''' <summary>
+	''' A step move with a time that is no number is refused before anything is written; one aborted
+	''' while it waits (no P6003 change comes) gives Ixx11 back its value from before the move.
+	''' </summary>
+	<Test> Public Sub AStepMoveRefusedOrAbortedLeavesIxx11AsItWas()
+		Dim refused, aborted As Integer
+		Dim boxes = RunTest(1, "I111=4000 I130=5000 I131=1280" & vbLf & Samples(500), Sub(p)
+			p.TmText.Text = "x"
+			p.MoveCommand.PerformClick()
+			refused = IVar(111)
+			p.TmText.Text = "500"
+			PmacDoc.GetResponseEx(Pmac, "P6003=0", True, "", 0)
+			Dim abort As New Timer With {.Interval = 300}
+			AddHandler abort.Tick, Sub()
+				abort.Stop()
+				p.KillCommand.PerformClick()
+			End Sub
+			abort.Start()
+			p.MoveCommand.PerformClick()
+			aborted = IVar(111)
+		End Sub)
+		Assert.That(boxes.Seen, Has.Some.StartsWith("Invalid Input"))
+		Assert.That({refused, aborted}, Iz.EqualTo({4000, 4000}))
+	End Sub
+
+	''' <summary>
+	''' A stepper's jog aborted before its 3 s are up is not marked finished and can be begun again;
+	''' a count that is no number is refused and leaves Begin jogging on.
+	''' </summary>
+	<Test> Public Sub AnAbortedOrRefusedJogCanBeBegunAgain()
+		Dim status As String = "", again As Boolean
+		Dim boxes = RunTest(1, "", Sub(p)
+			p.KillCommand.PerformClick()
+			Dim limit As Date = Now.AddSeconds(3.5)
+			Do While Now < limit
+				Application.DoEvents()
+				Threading.Thread.Sleep(10)
+			Loop
+			status = p.StatusLabel.Text
+			p.CountsText.Text = "x"
+			p.TestCommand.PerformClick()
+			again = p.TestCommand.Enabled
+		End Sub, type:=5)
+		Assert.That(status, Does.Not.StartWith("Jogging successfully finished"))
+		Assert.That(MotorSpec(1).Step4Finish, Iz.False)
+		Assert.That(boxes.Seen, Has.Some.StartsWith("Invalid Counts Input"))
+		Assert.That(again, Iz.True)
 	End Sub
 
 	<Test> Public Sub ABandwidthBelowThreeHertzWritesNothing()

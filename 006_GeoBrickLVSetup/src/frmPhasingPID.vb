@@ -264,6 +264,11 @@ TestCommandError:
         PmacDoc.SetIVariableLong(DeviceNo, 5, I5val)
         PIDComplete = False
         KillP = True
+        ' A jog still waiting for Timer2 is not marked finished; it can be started again.
+        If Timer2.Enabled Then
+            Timer2.Enabled = False
+            TestCommand.Enabled = True
+        End If
         OKCommand.Enabled = False
     End Sub
     ''' <summary>
@@ -278,6 +283,10 @@ TestCommandError:
             MsgBox(msg, MsgBoxStyle.OkOnly, "Obtained bandwidth is too low!")
             GoTo TestCommandError
         End If
+        If Not IsNumeric(SzText.Text) Or Not IsNumeric(TmText.Text) Then
+            MsgBox("Please enter a valid number for the step size and time.", MsgBoxStyle.OkOnly, "Invalid Input")
+            GoTo TestCommandError
+        End If
         PIDComplete = False
         If StPaOption.Item(0).Checked Then
             If CurrentMotor < 5 Then
@@ -289,10 +298,10 @@ TestCommandError:
                     PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex(8 + CurrentMotor - 5) & "4cfe", True, Resp, Status)
                 End If
             End If
-            ' Ixx11 is saved here and written back once the plot is drawn.
+            ' Ixx11 is saved here and written back once the plot is drawn, or on an abort.
             PmacDoc.GetIVariableLong(DeviceNo, MotorNo * 100 + 11, 0, TempIx11)
-            ' Example: SzText 500 gives 500 * 2 * 32 = 32000. SzText must be numeric, because this
-            ' handler has no On Error and a failed conversion raises out of the click.
+            ' Example: SzText 500 gives 500 * 2 * 32 = 32000. SzText and TmText were checked to be
+            ' numeric above, because this handler has no On Error.
             PmacDoc.GetResponseEx(DeviceNo, "I" & MotorNo * 100 + 11 & "=" & SzText.Text * 2 * 32, True, Ans, St)
             PmacDoc.GetIVariableLong(DeviceNo, 5, 0, I5val)
             PmacDoc.GetResponseEx(DeviceNo, "I5=I5|2", True, Ans, St)
@@ -349,7 +358,12 @@ TestCommandError:
             Timer1.Enabled = True
             Timer1.Enabled = True
             Do While tempL = 0 And AmpF = False And PosL = False And TimeOut > Microsoft.VisualBasic.DateAndTime.Timer
-                If KillP = True Then GoTo TestCommandError
+                ' Past midnight the Timer seconds start again from 0.
+                If TimeOut - Microsoft.VisualBasic.DateAndTime.Timer > 43200 Then TimeOut = TimeOut - 86400
+                If KillP = True Then
+                    PmacDoc.GetResponseEx(DeviceNo, "I" & MotorNo * 100 + 11 & "=" & TempIx11, True, Ans, St)
+                    GoTo TestCommandError
+                End If
                 System.Windows.Forms.Application.DoEvents()
             Loop
             Timer1.Enabled = False
@@ -461,6 +475,9 @@ TestCommandError:
             KillP = False
             If Not IsNumeric(CountsText.Text) Then
                 MsgBox("Please enter a valid number.", MsgBoxStyle.OkOnly, "Invalid Counts Input")
+                TestCommand.Enabled = True
+                MoveCommand.Enabled = True
+                OKCommand.Enabled = True
                 CountsText.Focus()
             Else
                 StatusLabel.Text = "Jogging Motor."
@@ -642,6 +659,7 @@ TestCommandError:
                 TimeOut = TimeOut + 10
                 Timer1.Enabled = True
                 Do While tempL = 0 And AmpF = False And PosL = False And TimeOut > Microsoft.VisualBasic.DateAndTime.Timer
+                    If TimeOut - Microsoft.VisualBasic.DateAndTime.Timer > 43200 Then TimeOut = TimeOut - 86400
                     If KillP = True Then
                         TestCommand.Enabled = True
                         MoveCommand.Enabled = True
@@ -736,6 +754,7 @@ TestCommandError:
             Timer1.Enabled = True
             Timer1.Enabled = True
             Do While tempL = 0 And AmpF = False And PosL = False And TimeOut > Microsoft.VisualBasic.DateAndTime.Timer
+                If TimeOut - Microsoft.VisualBasic.DateAndTime.Timer > 43200 Then TimeOut = TimeOut - 86400
                 If KillP = True Then
                     TestCommand.Enabled = True
                     MoveCommand.Enabled = True
