@@ -64,8 +64,8 @@
 		Assert.That(curve(1), Iz.EqualTo(1000000 / 256 / (32767 / BrickDrive.FRC(1))).Within(0.000001))
 		Assert.That(main(0), Does.StartWith("Voltage Test Successfully Finished."))
 		' With no gains on the controller the calculated ones are written at once.
-		Assert.That(main(1), Iz.EqualTo("0.1118067 0.0000000 0.8890378"))
-		Assert.That(Controller("I161 I162 I176"), Iz.EqualTo("0.1118067" & vbCrLf & "0" & vbCrLf & "0.889038"))
+		Assert.That(main(1), Iz.EqualTo("0.1120303 0.0000000 0.8908159"))
+		Assert.That(Controller("I161 I162 I176"), Iz.EqualTo("0.11203031" & vbCrLf & "0" & vbCrLf & "0.890816"))
 		Assert.That(main(2), Iz.EqualTo("Voltage Test Step Completed"))
 	End Sub
 
@@ -82,9 +82,9 @@
 			test.ImplCurLpGnsCommand.PerformClick()
 			test.Close()
 		End Sub)
-		Assert.That(shown, Iz.EqualTo("0.2236134 0.7780757 1.0000000"))
+		Assert.That(shown, Iz.EqualTo("0.2240606 0.7816318 1.0000000"))
 		Assert.That(before, Iz.EqualTo("0.01" & vbCrLf & "0.2" & vbCrLf & "0.5"))
-		Assert.That(Controller("I161 I162 I176"), Iz.EqualTo("0.2236134" & vbCrLf & "0.778076" & vbCrLf & "1"))
+		Assert.That(Controller("I161 I162 I176"), Iz.EqualTo("0.22406063" & vbCrLf & "0.781632" & vbCrLf & "1"))
 	End Sub
 
 	''' <summary>Abort while the PLC has not finished (no P6009) ends the wait at once, not at the time-out.</summary>
@@ -121,6 +121,50 @@
 		Assert.That(boxes.Seen(3), Does.StartWith("Voltage Test Successfully Finished."))
 		' R = 12 V / (593000 / 256 / (32767 / 33.7)) = 5.037 ohm; the current crosses 2/3 of the mean at sample 397.
 		Assert.That(shown, Iz.EqualTo("0.0015228 2.4533645 2.0000000"))
+	End Sub
+
+	''' <summary>Answering No to disabling the motors leaves the amplifier's control word as it was.</summary>
+	<Test> Public Sub DecliningToDisableTheMotorsWritesNothing()
+		Dim status As String = "", before As String = "", after As String = ""
+		Dim boxes = ProgramRun.Run(SixStepEnd & Gather(), Sub(f)
+			before = Controller("rx$78014")
+			Dim test = OpenTest(f, 0, "3", "1500")
+			status = test.StatusLabel.Text
+			after = Controller("rx$78014")
+			test.Close()
+		End Sub, "No", "No")
+		Assert.That(boxes.Seen(2), Does.StartWith("Disable Motors?"))
+		Assert.That(status, Iz.EqualTo("Tests not Completed."))
+		Assert.That(after, Iz.EqualTo(before))
+	End Sub
+
+	''' <summary>
+	''' A test time of 5000 ms: the six-step PLC's eleven waits take 55 s, and the program waits for
+	''' its end (P6009 = 10) instead of timing out.
+	''' </summary>
+	<Test> Public Sub ALongSixStepTestIsWaitedFor()
+		Dim boxes = ProgramRun.Run(SixStepEnd.Replace("P6009=10", "P6009=5") & Gather(), Sub(f)
+			Dim plcEnd As New Timer With {.Interval = 55500}
+			AddHandler plcEnd.Tick, Sub()
+				plcEnd.Stop()
+				PmacDoc.GetResponseEx(Pmac, "P6009=10", True, "", 0)
+			End Sub
+			plcEnd.Start()
+			OpenTest(f, 0, "3", "5000").Close()
+		End Sub)
+		Assert.That(boxes.Seen(3), Does.StartWith("Voltage Test Successfully Finished."))
+	End Sub
+
+	''' <summary>A stepper test whose PLC never ends times out and clears the PLC's run flag P6008.</summary>
+	<Test> Public Sub ATimedOutTestStopsThePlc()
+		Dim flag As String = ""
+		Dim boxes = ProgramRun.Run("P6008=-1", Sub(f)
+			Dim test = OpenTest(f, 5, "3", "1000")
+			flag = Controller("P6008")
+			test.Close()
+		End Sub)
+		Assert.That(boxes.Seen(3), Does.StartWith("Timed Out"))
+		Assert.That(flag, Iz.EqualTo("0"))
 	End Sub
 
 	<Test> Public Sub EmptyTimeOrVoltageAboveTheBusIsRefusedBeforeAnythingIsSent()

@@ -6,9 +6,11 @@ Partial Friend Class frmVoltageTest
 	
 	Private Sub Stepper()
 		On Error GoTo ErrHandler
+		Dim RestoreOnError As Boolean
 		
 		' The IsNumeric check comes first because CInt throws on non-numeric text, which would
-		' reach ErrHandler and end the program. CInt also rounds, so "999.6" passes as 1000.
+		' reach ErrHandler and end the program. CInt also rounds, so "999.6" passes as 1000, and
+		' the rounded number is what the test PLC gets.
 		If Not IsNumeric(TimeText.Text) Then
 			MsgBox("Please enter a valid integer between 1000 and 8000 msec for the Test Time and Try again.", MsgBoxStyle.OKOnly, "Error!")
 			Exit Sub
@@ -17,6 +19,7 @@ Partial Friend Class frmVoltageTest
 			MsgBox("Please enter a valid integer between 1000 and 8000 msec for the Test Time and Try again.", MsgBoxStyle.OKOnly, "Error!")
 			Exit Sub
 		End If
+		TimeText.Text = CStr(CInt(TimeText.Text))
 		
 		If Not IsNumeric(VoltageText.Text) Then
 			MsgBox("Please enter a valid integer between 1 and " & CStr(BrickDrive.BusVoltage) & " Volts for the Test Voltage and Try again.", MsgBoxStyle.OKOnly, "Error!")
@@ -41,15 +44,6 @@ Partial Friend Class frmVoltageTest
 		AbortCommand.Enabled = True
 		StatusLabel.ForeColor = System.Drawing.Color.Red
 		
-		If CurrentMotor < 5 Then
-			PmacDoc.GetResponseEx(Pmac, "wx$78014,$f" & Hex(7 + CurrentMotor) & "cdfe", True, Resp, Status)
-			PmacDoc.GetResponseEx(Pmac, "wx$78014,$f" & Hex(7 + CurrentMotor) & "4dfe", True, Resp, Status)
-		ElseIf AmplifierType = AmplifierClass.EIGHTAXES Then 
-			PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex(3 + CurrentMotor) & "cdfe", True, Resp, Status)
-			PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex(3 + CurrentMotor) & "4dfe", True, Resp, Status)
-		End If
-		StatusLabel.Text = "All motors disabled before test."
-		
 		PmacDoc.GetResponseEx(Pmac, I5var, True, Buf, Sta)
 		TempI5 = CInt(Buf)
 		' Bit value 2 is forced on for the test PLC. The downloaded file applies the same I5=I5|2,
@@ -59,12 +53,20 @@ Partial Friend Class frmVoltageTest
 		PmacDoc.GetResponseEx(Pmac, I10var, True, Buf, Sta)
 		TempI10 = CInt(Buf)
 		
-		' Declining exits after the disable writes above but before any I-variable is read back or
-		' changed.
+		' Declining exits before the motors are disabled and before any I-variable is changed.
 		If MsgBox("All motors will be disabled now to perform the tests. If you have phased motors they may have to be rephased after this test. Also I5 will be temporarily set to " & CStr(Counter2) & " in order to run the test PLC. Do you want to continue with the tests?", MsgBoxStyle.YesNo, "Disable Motors?") = MsgBoxResult.No Then
 			StatusLabel.Text = "Tests not Completed."
 			Exit Sub
 		End If
+		
+		If CurrentMotor < 5 Then
+			PmacDoc.GetResponseEx(Pmac, "wx$78014,$f" & Hex(7 + CurrentMotor) & "cdfe", True, Resp, Status)
+			PmacDoc.GetResponseEx(Pmac, "wx$78014,$f" & Hex(7 + CurrentMotor) & "4dfe", True, Resp, Status)
+		ElseIf AmplifierType = AmplifierClass.EIGHTAXES Then 
+			PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex(3 + CurrentMotor) & "cdfe", True, Resp, Status)
+			PmacDoc.GetResponseEx(Pmac, "wx$78114,$f" & Hex(3 + CurrentMotor) & "4dfe", True, Resp, Status)
+		End If
+		StatusLabel.Text = "All motors disabled before test."
 		
 		
 		'Store the current I100 vars:
@@ -96,6 +98,8 @@ Partial Friend Class frmVoltageTest
 		TempI7001 = CInt(Buf)
 		PmacDoc.GetResponseEx(Pmac, I7002var, True, Buf, Sta)
 		TempI7002 = CInt(Buf)
+		' From here on a critical error writes the saved settings back before the program ends.
+		RestoreOnError = True
 		' I7002 is held at 0 for the test and restored from TempI7002 at the end.
 		PmacDoc.GetResponseEx(Pmac, I7002var & "=0", True, Buf, Sta)
 		
@@ -231,17 +235,21 @@ Partial Friend Class frmVoltageTest
 		
 		StatusLabel.Text = "Starting the Test."
 		TimeOut = Timer
-		TimeOut = TimeOut + 40
+		TimeOut = TimeOut + 40 + 5 * CInt(TimeText.Text) / 1000
 		ShowStatus = True
 		TestProgress = 0
 		
 		' TestProgress changes outside this method while DoEvents runs. The wait ends when it
-		' reaches 98 or 40 seconds after start, as counted by the VB Timer seconds value.
+		' reaches 98 or 40 seconds after the PLC's five waits of the test time, as counted by the
+		' VB Timer seconds value, which starts again from 0 at midnight.
 		Do While TestProgress < 98 And TimeOut > Timer
+			If TimeOut - Timer > 43200 Then TimeOut = TimeOut - 86400
 			System.Windows.Forms.Application.DoEvents()
 		Loop 
 		
 		If TimeOut <= Timer Then
+			' The PLC's run flag is cleared, as Abort does, so it stops and zeroes its outputs.
+			PmacDoc.GetResponseEx(Pmac, "P" & CStr(BasePVarVT + 8) & " = 0", True, Buf, Sta)
 			MsgBox("Test Timed out. Please try the Test again.", MsgBoxStyle.OKOnly, "Timed Out")
 			TestAborted = True
 			ShowStatus = False
@@ -301,9 +309,9 @@ Partial Friend Class frmVoltageTest
 			'Retrieve the data for the average offset in Phase A
 			Sumof200vals = 0
 			' GDSamples must be at least 550 so the first index is not negative, and the upper
-			' index must fit a Short. The window ends 50 samples before the last one, and
-			' PhaseAOffset is removed from every sample.
-			For Counter2 = CShort(GDSamples - 550) To CShort(GDSamples - 50)
+			' index must fit a Short. The window of 500 samples ends 50 samples before the last
+			' one, and PhaseAOffset is removed from every sample.
+			For Counter2 = CShort(GDSamples - 550) To CShort(GDSamples - 51)
 				Sumof200vals = Sumof200vals + GDdata(Counter2) - PhaseAOffset
 			Next Counter2
 			AveragePeak = Sumof200vals / 500
@@ -401,6 +409,7 @@ Partial Friend Class frmVoltageTest
 		End If
 		
 		
+RestoreSettings: 
 		'Now set the I100 variables back to the original values...
 		If AmplifierType = AmplifierClass.EIGHTAXES Then
 			For Counter1 = 0 To 7
@@ -424,6 +433,7 @@ Partial Friend Class frmVoltageTest
 		
 		' Clearing the PLC buffer leaves no test program on the controller after the run.
 		PmacDoc.GetResponseEx(Pmac, "Open PLC " & CStr(BrickDrive.PLCNo1) & " Clear Close", True, Buf, Sta)
+		If Not RestoreOnError Then End
 		If Not TestAborted Then
 			StatusLabel.Text = "Voltage Test Successfully Finished. Please Exit this screen to return to the main Program."
 			StatusLabel.ForeColor = System.Drawing.Color.Black
@@ -449,11 +459,15 @@ Partial Friend Class frmVoltageTest
 		Exit Sub
 		
 ErrHandler: 
-		' The message appears only while ExceptionWindowsCounter is 0, and End then stops the
-		' whole application.
+		' The message appears only while ExceptionWindowsCounter is 0. Settings the test has
+		' changed are written back first, once; End then stops the whole application.
 		If ExceptionWindowsCounter = 0 Then
 			MsgBox("A Critical Error Has Occured. You may have lost communication or have a serious problem in your system. Please check your system and try again.", MsgBoxStyle.OKOnly, "Critical Error!")
 			ExceptionWindowsCounter = 1
+		End If
+		If RestoreOnError Then
+			RestoreOnError = False
+			Resume RestoreSettings
 		End If
 		End
 	End Sub

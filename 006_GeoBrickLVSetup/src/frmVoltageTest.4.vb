@@ -11,11 +11,13 @@ Partial Friend Class frmVoltageTest
         Dim i As Integer
         Dim ix72Value As Object
         Dim implementRequested As Boolean
+        Dim RestoreOnError As Boolean
+        On Error GoTo BadError
 
 
         largest = -1.79E+308
-        ' CInt rounds, so the bounds are checked on the rounded value, while the text itself is
-        ' later pasted into the PLC.
+        ' CInt rounds, so the bounds are checked on the rounded value, and that value is what
+        ' the PLC gets.
         If Not IsNumeric(TimeText.Text) Then
             MsgBox("Please enter a valid integer between 50 and 500 msec for the Test Time and Try again.", MsgBoxStyle.OKOnly, "Error!")
         ElseIf CInt(TimeText.Text) < 50 Or CInt(TimeText.Text) > 500 Then
@@ -26,26 +28,13 @@ Partial Friend Class frmVoltageTest
             MsgBox("Please enter a valid integer between 1 and " & BrickDrive.BusVoltage & " Volts for the Test Voltage and Try again.", MsgBoxStyle.OKOnly, "Error!")
         Else
 
+            TimeText.Text = CStr(CInt(TimeText.Text))
             TestVoltage = CDbl(VoltageText.Text)
             ' For example, 24 V on a 48 V bus gives 50 percent.
             TestPercent = 100 * TestVoltage / BrickDrive.BusVoltage
             TestAborted = False
             AbortCommand.Enabled = True
             StatusLabel.ForeColor = Color.Red
-            StatusLabel.Text = "All motors disabled before test."
-            'disable the motors
-            If CurrentMotor < 5 Then
-                ' Hex(7 + CurrentMotor) gives "8" for motor 1 and "B" for motor 4. Motors 5 to 8
-                ' use Hex(3 + CurrentMotor) on the second address and get the same digits. On a
-                ' four-axis drive, motors above 4 get no write.
-                PmacDoc.GetResponseEx(Pmac, ("wx$78014,$f" & Hex(7 + CurrentMotor) & "ccfe"), True, Resp, Status)
-                PmacDoc.GetResponseEx(Pmac, ("wx$78014,$f" & Hex(7 + CurrentMotor) & "4cfe"), True, Resp, Status)
-            Else
-                If AmplifierType = AmplifierClass.EIGHTAXES Then
-                    PmacDoc.GetResponseEx(Pmac, ("wx$78114,$f" & Hex(3 + CurrentMotor) & "ccfe"), True, Resp, Status)
-                    PmacDoc.GetResponseEx(Pmac, ("wx$78114,$f" & Hex(3 + CurrentMotor) & "4cfe"), True, Resp, Status)
-                End If
-            End If
             'save the original values in the PMAC
             PmacDoc.GetResponseEx(Pmac, I5var, True, Buf, Sta)
             ' I5 and I10 are saved here and written back at the end. Counter2 is I5 with value 2
@@ -56,11 +45,25 @@ Partial Friend Class frmVoltageTest
             PmacDoc.GetResponseEx(Pmac, I10var, True, Buf, Sta)
             TempI10 = CInt(Buf)
 
-            ' Answering No skips the test and every restore step below. The writes above have
-            ' already been sent.
+            ' Answering No skips the test and every restore step below, and nothing has been
+            ' written yet.
             If MsgBox("All motors will be disabled now to perform the tests. If you have phased motors they may have to be rephased after this test. Also I5 will be temporarily set to " & CStr(Counter2) & " in order to run the test PLC. Do you want to continue with the tests?", MsgBoxStyle.YesNo, "Disable Motors?") = MsgBoxResult.No Then
                 StatusLabel.Text = "Tests not Completed."
             Else
+                StatusLabel.Text = "All motors disabled before test."
+                'disable the motors
+                If CurrentMotor < 5 Then
+                    ' Hex(7 + CurrentMotor) gives "8" for motor 1 and "B" for motor 4. Motors 5 to 8
+                    ' use Hex(3 + CurrentMotor) on the second address and get the same digits. On a
+                    ' four-axis drive, motors above 4 get no write.
+                    PmacDoc.GetResponseEx(Pmac, ("wx$78014,$f" & Hex(7 + CurrentMotor) & "ccfe"), True, Resp, Status)
+                    PmacDoc.GetResponseEx(Pmac, ("wx$78014,$f" & Hex(7 + CurrentMotor) & "4cfe"), True, Resp, Status)
+                Else
+                    If AmplifierType = AmplifierClass.EIGHTAXES Then
+                        PmacDoc.GetResponseEx(Pmac, ("wx$78114,$f" & Hex(3 + CurrentMotor) & "ccfe"), True, Resp, Status)
+                        PmacDoc.GetResponseEx(Pmac, ("wx$78114,$f" & Hex(3 + CurrentMotor) & "4cfe"), True, Resp, Status)
+                    End If
+                End If
                 If AmplifierType = AmplifierClass.EIGHTAXES Then
                     ' The Ix00 and Ix01 values are saved with zero-based indexes and must fit a
                     ' Short. They are restored at the end, after the test has zeroed them.
@@ -89,6 +92,9 @@ Partial Friend Class frmVoltageTest
                 TempI7001 = CInt(Buf)
                 PmacDoc.GetResponseEx(Pmac, I7002var, True, Buf, Sta)
                 TempI7002 = CInt(Buf)
+                ' From here on a critical error writes the saved settings back before the program
+                ' ends.
+                RestoreOnError = True
                 ' I7002 stays at 0 for the whole test and TempI7002 is written back at the end.
                 PmacDoc.GetResponseEx(Pmac, I7002var & "=0", True, Buf, Sta)
                 ' Worked example: I7000=6527 and I7001=0 give (13057 * 1 * 640 / 9) = 928497.8,
@@ -347,9 +353,14 @@ Partial Friend Class frmVoltageTest
                 ShowStatus = True
                 TestProgress = 0
                 While TestProgress < 98 And TimeOut > VB.Timer
+                    ' Past midnight the Timer seconds start again from 0.
+                    If TimeOut - VB.Timer > 43200 Then TimeOut = TimeOut - 86400
                     System.Windows.Forms.Application.DoEvents()
                 End While
                 If TimeOut <= VB.Timer Then
+                    ' The PLC's run flag is cleared, as Abort does, so it stops and zeroes its
+                    ' outputs.
+                    PmacDoc.GetResponseEx(Pmac, "P" & CStr(BasePVarVT + 8) & " = 0", True, Buf, Sta)
                     MsgBox("Test Timed out. Please try the Test again.", MsgBoxStyle.OKOnly, "Timed Out")
                     TestAborted = True
                     ShowStatus = False
@@ -458,12 +469,14 @@ Partial Friend Class frmVoltageTest
                     ShowStatus = True
                     TestProgress = 0
                     While TestProgress < 98 And TimeOut > VB.Timer
+                        If TimeOut - VB.Timer > 43200 Then TimeOut = TimeOut - 86400
                         System.Windows.Forms.Application.DoEvents()
                     End While
                     ' The motor is killed after the wait whether or not the wait timed out.
                     PmacDoc.GetResponseEx(Pmac, "#" & CStr(MotorNo) & "k", True, Buf, Sta)
                     Timer1.Enabled = False
                     If TimeOut <= VB.Timer Then
+                        PmacDoc.GetResponseEx(Pmac, "P" & CStr(BasePVarVT + 8) & " = 0", True, Buf, Sta)
                         MsgBox("Test Timed out. Please try the Test again.", MsgBoxStyle.OKOnly, "Timed Out")
                         TestAborted = True
                         ShowStatus = False
@@ -618,6 +631,7 @@ Partial Friend Class frmVoltageTest
                     SettingLabel.Text = "The following I-Variables have been set for your commutation: Ix72=" & CStr(TempIx72) & " Ix70=" & CStr(TempIx70) & " Ix71=" & CStr(TempIx71) & " Ix29=" & CStr(TempIx29) & " Ix79=" & CStr(TempIx79)
                 End If
 
+RestoreSettings:
                 ' This restore runs after a timeout as well, because it sits outside the
                 ' TestAborted check.
                 If AmplifierType = AmplifierClass.EIGHTAXES Then
@@ -641,6 +655,7 @@ Partial Friend Class frmVoltageTest
                 PmacDoc.GetResponseEx(Pmac, I7002var & "=" & CStr(TempI7002), True, Buf, Sta)
                 ' Clearing the PLC leaves no test program behind on the controller.
                 PmacDoc.GetResponseEx(Pmac, "Open PLC " & CStr(BrickDrive.PLCNo1) & " Clear Close", True, Buf, Sta)
+                If Not RestoreOnError Then End
                 If Not TestAborted Then
                     StatusLabel.Text = "Voltage Test Successfully Finished. Please Exit this screen to return to the main Program."
                     StatusLabel.ForeColor = Color.Black
@@ -668,5 +683,17 @@ Partial Friend Class frmVoltageTest
                 End If
             End If
         End If
+        Exit Sub
+BadError:
+        ' As in StartCommand_Click, with the settings the test has changed written back first, once.
+        If ExceptionWindowsCounter = 0 Then
+            MsgBox("A Critical Error Has Occured. You may have lost communication or have a serious problem in your system. Please check your system and try again.", MsgBoxStyle.OKOnly, "Critical Error!")
+            ExceptionWindowsCounter = 1
+        End If
+        If RestoreOnError Then
+            RestoreOnError = False
+            Resume RestoreSettings
+        End If
+        End
     End Sub
 End Class

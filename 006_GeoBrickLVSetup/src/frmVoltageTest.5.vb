@@ -11,9 +11,11 @@ Partial Friend Class frmVoltageTest
 	''' </summary>
 	Private Sub SixStep()
 		On Error GoTo BadError
+		Dim RestoreOnError As Boolean
 		
 		' Test time must be 1000 to 8000 ms and voltage 1 V up to the bus voltage. A failure exits
-		' before anything is sent to the controller.
+		' before anything is sent to the controller. The test PLC gets the time as the whole
+		' number checked.
 		If Not IsNumeric(TimeText.Text) Then
 			MsgBox("Please enter a valid integer between 1000 and 8000 msec for the Test Time and Try again.", MsgBoxStyle.OkOnly, "Error!")
 			Exit Sub
@@ -21,6 +23,7 @@ Partial Friend Class frmVoltageTest
 			MsgBox("Please enter a valid integer between 1000 and 8000 msec for the Test Time and Try again.", MsgBoxStyle.OkOnly, "Error!")
 			Exit Sub
 		End If
+		TimeText.Text = CStr(CInt(TimeText.Text))
 		If Not IsNumeric(VoltageText.Text) Then
 			MsgBox("Please enter a valid integer between 1 and " & BrickDrive.BusVoltage & " Volts for the Test Voltage and Try again.", MsgBoxStyle.OkOnly, "Error!")
 			Exit Sub
@@ -45,19 +48,6 @@ Partial Friend Class frmVoltageTest
 		
 		AbortCommand.Enabled = True
 		StatusLabel.ForeColor = System.Drawing.Color.Red
-		If CurrentMotor < 5 Then
-			' CurrentMotor 1 gives Hex(8) = "8". Motors 5 and up use the second block with Hex(3 +
-			' CurrentMotor), so motor 5 also gives "8". On other amplifier types nothing is
-			' written for motors 5 and up.
-			PmacDoc.GetResponseEx(Pmac, "wx" & Chr(36) & "78014," & Chr(36) & "f" & Hex(7 + CurrentMotor) & "ccfe", True, Resp, Status)
-			PmacDoc.GetResponseEx(Pmac, "wx" & Chr(36) & "78014," & Chr(36) & "f" & Hex(7 + CurrentMotor) & "4cfe", True, Resp, Status)
-		Else
-			If AmplifierType = AmplifierClass.EIGHTAXES Then
-				PmacDoc.GetResponseEx(Pmac, "wx" & Chr(36) & "78114," & Chr(36) & "f" & Hex(3 + CurrentMotor) & "ccfe", True, Resp, Status)
-				PmacDoc.GetResponseEx(Pmac, "wx" & Chr(36) & "78114," & Chr(36) & "f" & Hex(3 + CurrentMotor) & "4cfe", True, Resp, Status)
-			End If
-		End If
-		StatusLabel.Text = "All motors disabled before test."
 		
 		' CInt and CShort raise an error on a non-numeric controller reply, which goes to
 		' BadError.
@@ -75,6 +65,20 @@ Partial Friend Class frmVoltageTest
 			StatusLabel.Text = "Tests not Completed."
 			Exit Sub
 		End If
+		
+		If CurrentMotor < 5 Then
+			' CurrentMotor 1 gives Hex(8) = "8". Motors 5 and up use the second block with Hex(3 +
+			' CurrentMotor), so motor 5 also gives "8". On other amplifier types nothing is
+			' written for motors 5 and up.
+			PmacDoc.GetResponseEx(Pmac, "wx" & Chr(36) & "78014," & Chr(36) & "f" & Hex(7 + CurrentMotor) & "ccfe", True, Resp, Status)
+			PmacDoc.GetResponseEx(Pmac, "wx" & Chr(36) & "78014," & Chr(36) & "f" & Hex(7 + CurrentMotor) & "4cfe", True, Resp, Status)
+		Else
+			If AmplifierType = AmplifierClass.EIGHTAXES Then
+				PmacDoc.GetResponseEx(Pmac, "wx" & Chr(36) & "78114," & Chr(36) & "f" & Hex(3 + CurrentMotor) & "ccfe", True, Resp, Status)
+				PmacDoc.GetResponseEx(Pmac, "wx" & Chr(36) & "78114," & Chr(36) & "f" & Hex(3 + CurrentMotor) & "4cfe", True, Resp, Status)
+			End If
+		End If
+		StatusLabel.Text = "All motors disabled before test."
 		
 		
 		If AmplifierType = AmplifierClass.EIGHTAXES Then
@@ -107,6 +111,8 @@ Partial Friend Class frmVoltageTest
 
         PmacDoc.GetResponseEx(Pmac, I7002var, True, Buf, Sta)
         TempI7002 = CInt(Buf)
+        ' From here on a critical error writes the saved settings back before the program ends.
+        RestoreOnError = True
 
         ' I7002 is held at 0 during the test and restored from TempI7002 at the end.
         PmacDoc.GetResponseEx(Pmac, I7002var & "=0", True, Buf, Sta)
@@ -317,19 +323,22 @@ Partial Friend Class frmVoltageTest
         StatusLabel.Text = "Starting the Test."
         
         TimeOut = CInt(Timer)
-        TimeOut = TimeOut + 50
+        TimeOut = TimeOut + 50 + 11 * CInt(TimeText.Text) / 1000
         
         ShowStatus = True
         TestProgress = 0
         
-        ' The wait ends when TestProgress reaches 98 or after a fixed 50 s, whatever test time was
-        ' entered. TestProgress is only reset here, so event code run through DoEvents has to
-        ' advance it.
+        ' The wait ends when TestProgress reaches 98 or 50 s after the PLC's eleven waits of the
+        ' test time; past midnight the Timer seconds start again from 0. TestProgress is only reset
+        ' here, so event code run through DoEvents has to advance it.
         Do While TestProgress < 98 And TimeOut > Timer
+            If TimeOut - Timer > 43200 Then TimeOut = TimeOut - 86400
             System.Windows.Forms.Application.DoEvents()
         Loop
         
         If TimeOut <= Timer Then
+            ' The PLC's run flag is cleared, as Abort does, so it stops and zeroes its outputs.
+            PmacDoc.GetResponseEx(Pmac, "P" & CStr(BasePVarVT + 8) & " = 0", True, Buf, Sta)
             MsgBox("Test Timed out. Please try the Test again.", MsgBoxStyle.OkOnly, "Timed Out")
             TestAborted = True
             ShowStatus = False
@@ -448,7 +457,7 @@ Partial Friend Class frmVoltageTest
 
             ' Reading PeakCurrent ignoring the high freq components and summing
             ' up 500 values
-            For Counter2 = (GDSamples - 550) To (GDSamples - 50)
+            For Counter2 = (GDSamples - 550) To (GDSamples - 51)
                 ' This needs GDSamples of at least 550. The newest 50 samples are left out, and
                 ' each sample is corrected by the phase A offset.
                 Sumof200vals = Sumof200vals + GDdata(Counter2) - PhaseAOffset
@@ -575,6 +584,7 @@ Partial Friend Class frmVoltageTest
 
         End If
 
+RestoreSettings:
         'THIS IS TO RESTORE THE I7000 VARIABLES TO DEFAULT VALUES IMPORTANT FOR THE MEASURE RESISTANCE TEST
         If AmplifierType = AmplifierClass.EIGHTAXES Then
             ' The restore runs after success, abort and time-out alike, writing back the values
@@ -598,6 +608,7 @@ Partial Friend Class frmVoltageTest
         PmacDoc.GetResponseEx(Pmac, I7002var & "=" & CStr(TempI7002), True, Buf, Sta)
         ' Leaves PLC PLCNo1 empty once the test is over.
         PmacDoc.GetResponseEx(Pmac, "Open PLC " & CStr(BrickDrive.PLCNo1) & " Clear Close", True, Buf, Sta)
+        If Not RestoreOnError Then End
         If Not TestAborted Then
             StatusLabel.Text = "Voltage Test Successfully Finished. Please Exit this screen to return to the main Program."
             StatusLabel.ForeColor = System.Drawing.Color.Black
@@ -629,11 +640,15 @@ Partial Friend Class frmVoltageTest
         
         Exit Sub
 BadError: 
-        ' The message is shown only once per run. End then stops the whole application, so the
-        ' saved settings are not written back on this path.
+        ' The message is shown only once per run. Settings the test has changed are written back
+        ' first, once; End then stops the whole application.
         If ExceptionWindowsCounter = 0 Then
             MsgBox("A Critical Error Has Occured. You may have lost communication or have a serious problem in your system. Please check your system and try again.", MsgBoxStyle.OkOnly, "Critical Error!")
             ExceptionWindowsCounter = 1
+        End If
+        If RestoreOnError Then
+            RestoreOnError = False
+            Resume RestoreSettings
         End If
         End
     End Sub
