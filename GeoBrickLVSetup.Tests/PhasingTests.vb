@@ -24,7 +24,8 @@
 	''' <summary>
 	''' Clicks the motor's Phasing and PID button as the voltage test leaves it, runs the test in the
 	''' form, hands the form to tune and then clicks Continue (or closes the form when Continue is
-	''' off). A motor given after is phased by Halls, and after gets the main form.
+	''' off). A motor given after is phased by Halls, and after gets the main form. The motor is of
+	''' type 0 (a servo) unless another type is given.
 	''' </summary>
 	Private Shared Function RunTest(ByVal motor As Integer, ByVal start As String, ByVal tune As Action(Of frmPhasingPID), Optional ByVal after As Action(Of frmMain) = Nothing, Optional ByVal type As Short = 0) As MsgBoxAnswerer
 		Return ProgramRun.Run("P6003=100 " & start, Sub(f)
@@ -100,7 +101,8 @@
 
 	''' <summary>
 	''' A step move with a time that is no number is refused before anything is written; one aborted
-	''' while it waits (no P6003 change comes) gives Ixx11 back its value from before the move.
+	''' while it waits (its PLC clears P6003, and nothing sets it) gives Ixx11 back its value from
+	''' before the move.
 	''' </summary>
 	<Test> Public Sub AStepMoveRefusedOrAbortedLeavesIxx11AsItWas()
 		Dim refused, aborted As Integer
@@ -109,7 +111,6 @@
 			p.MoveCommand.PerformClick()
 			refused = IVar(111)
 			p.TmText.Text = "500"
-			PmacDoc.GetResponseEx(Pmac, "P6003=0", True, "", 0)
 			Dim abort As New Timer With {.Interval = 300}
 			AddHandler abort.Tick, Sub()
 				abort.Stop()
