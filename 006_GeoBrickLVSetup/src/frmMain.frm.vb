@@ -144,7 +144,7 @@ JUMP:
                         VoltageTestCommand(Counter1).Text = "Voltage Test Step Incomplete"
                         VoltageTestCommand(Counter1).BackColor = System.Drawing.SystemColors.Control
                         PhasingPIDCommand(Counter1).Enabled = False
-                        PhasingPIDCommand(Counter1).Text = "Voltage Test Step Incomplete"
+                        PhasingPIDCommand(Counter1).Text = "Phasing and PID Step Incomplete"
                         PhasingPIDCommand(Counter1).BackColor = System.Drawing.SystemColors.Control
                     Next
                     MsgBox("Please confirm your feedback information to access the Voltage Tests.", MsgBoxStyle.OkOnly, "Information.")
