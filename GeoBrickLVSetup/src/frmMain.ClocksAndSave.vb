@@ -88,7 +88,7 @@ Partial Friend Class frmMain
             ' The list offers divisors 1 to 16 of twice the PWM frequency, and stops early once a
             ' result would be 10 Hz or less. Index n means divisor n + 1.
             Do While BrickDrive.PhaseFreq / (Counter1 + 1) > 10 And Counter1 < 16
-                PhaseFreqCombo.Items.Insert(Counter1, CStr(VB6.Format((BrickDrive.PhaseFreq / (1000 * (Counter1 + 1))), "#0.00")) + "kHz")
+                PhaseFreqCombo.Items.Insert(Counter1, VB6.Format((BrickDrive.PhaseFreq / (1000 * (Counter1 + 1))), "#0.00") + "kHz")
                 Counter1 = Counter1 + 1
             Loop
             ' I7001 must be below the number of entries just listed, at most 16. Otherwise
@@ -100,7 +100,7 @@ Partial Friend Class frmMain
             BrickDrive.ServoFreq = BrickDrive.PhaseFreq
             ' Same scheme for servo, with a floor of 1 Hz.
             Do While BrickDrive.ServoFreq / (Counter1 + 1) > 1 And Counter1 < 16
-                ServoFreqCombo.Items.Insert(Counter1, CStr(VB6.Format(BrickDrive.ServoFreq / (1000 * (Counter1 + 1)), "#0.00")) + "kHz")
+                ServoFreqCombo.Items.Insert(Counter1, VB6.Format(BrickDrive.ServoFreq / (1000 * (Counter1 + 1)), "#0.00") + "kHz")
                 Counter1 = Counter1 + 1
             Loop
             ServoFreqCombo.SelectedIndex = BrickDrive.I7002
