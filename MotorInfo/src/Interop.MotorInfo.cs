@@ -72,7 +72,7 @@ namespace MotorInfo
             // they all share one list and one connection point.
             System.Threading.Monitor.Enter(this);
             __Motor_SinkHelper motor_SinkHelper = default(__Motor_SinkHelper);
-            int num = default(int);
+            int dwCookie = default(int);
             try
             {
                 if (m_ConnectionPoint == null)
@@ -80,11 +80,11 @@ namespace MotorInfo
                     Init();
                 }
                 motor_SinkHelper = new __Motor_SinkHelper();
-                num = 0;
+                dwCookie = 0;
                 // The cookie returned here is the only way to disconnect this helper later, so it
                 // is stored on the helper.
-                m_ConnectionPoint.Advise(motor_SinkHelper, out num);
-                motor_SinkHelper.m_dwCookie = num;
+                m_ConnectionPoint.Advise(motor_SinkHelper, out dwCookie);
+                motor_SinkHelper.m_dwCookie = dwCookie;
                 // Only this event's delegate field is set; the helper's other delegate fields stay
                 // null, which is how each remove method skips helpers for other events.
                 motor_SinkHelper.m_ClickDelegate = handler;
@@ -115,17 +115,17 @@ namespace MotorInfo
                     // example, with 3 helpers, count is 3, and removing one leaves 2, so the
                     // connection is kept.
                     int count = m_aEventSinkHelpers.Count;
-                    int num = 0;
+                    int i = 0;
                     if (0 < count)
                     {
                         while (true)
                         {
-                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[num];
+                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[i];
                             // A null check first, because this helper may serve a different event,
                             // leaving this field null.
                             if (motor_SinkHelper.m_ClickDelegate != null && motor_SinkHelper.m_ClickDelegate.Equals(handler))
                             {
-                                m_aEventSinkHelpers.RemoveAt(num);
+                                m_aEventSinkHelpers.RemoveAt(i);
                                 m_ConnectionPoint.Unadvise(motor_SinkHelper.m_dwCookie);
                                 // Other helpers, possibly for other events, are still in the list,
                                 // so the shared connection point must stay.
@@ -143,8 +143,8 @@ namespace MotorInfo
                                 m_aEventSinkHelpers = null;
                                 break;
                             }
-                            num++;
-                            if (num >= count)
+                            i++;
+                            if (i >= count)
                             {
                                 break;
                             }
@@ -165,7 +165,7 @@ namespace MotorInfo
         {
             System.Threading.Monitor.Enter(this);
             __Motor_SinkHelper motor_SinkHelper = default(__Motor_SinkHelper);
-            int num = default(int);
+            int dwCookie = default(int);
             try
             {
                 if (m_ConnectionPoint == null)
@@ -173,9 +173,9 @@ namespace MotorInfo
                     Init();
                 }
                 motor_SinkHelper = new __Motor_SinkHelper();
-                num = 0;
-                m_ConnectionPoint.Advise(motor_SinkHelper, out num);
-                motor_SinkHelper.m_dwCookie = num;
+                dwCookie = 0;
+                m_ConnectionPoint.Advise(motor_SinkHelper, out dwCookie);
+                motor_SinkHelper.m_dwCookie = dwCookie;
                 motor_SinkHelper.m_DblClickDelegate = handler;
                 m_aEventSinkHelpers.Add(motor_SinkHelper);
             }
@@ -197,15 +197,15 @@ namespace MotorInfo
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    int num = 0;
+                    int i = 0;
                     if (0 < count)
                     {
                         while (true)
                         {
-                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[num];
+                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[i];
                             if (motor_SinkHelper.m_DblClickDelegate != null && motor_SinkHelper.m_DblClickDelegate.Equals(handler))
                             {
-                                m_aEventSinkHelpers.RemoveAt(num);
+                                m_aEventSinkHelpers.RemoveAt(i);
                                 m_ConnectionPoint.Unadvise(motor_SinkHelper.m_dwCookie);
                                 if (count > 1)
                                 {
@@ -217,8 +217,8 @@ namespace MotorInfo
                                 m_aEventSinkHelpers = null;
                                 break;
                             }
-                            num++;
-                            if (num >= count)
+                            i++;
+                            if (i >= count)
                             {
                                 break;
                             }
@@ -239,7 +239,7 @@ namespace MotorInfo
         {
             System.Threading.Monitor.Enter(this);
             __Motor_SinkHelper motor_SinkHelper = default(__Motor_SinkHelper);
-            int num = default(int);
+            int dwCookie = default(int);
             try
             {
                 if (m_ConnectionPoint == null)
@@ -247,9 +247,9 @@ namespace MotorInfo
                     Init();
                 }
                 motor_SinkHelper = new __Motor_SinkHelper();
-                num = 0;
-                m_ConnectionPoint.Advise(motor_SinkHelper, out num);
-                motor_SinkHelper.m_dwCookie = num;
+                dwCookie = 0;
+                m_ConnectionPoint.Advise(motor_SinkHelper, out dwCookie);
+                motor_SinkHelper.m_dwCookie = dwCookie;
                 motor_SinkHelper.m_KeyDownDelegate = handler;
                 m_aEventSinkHelpers.Add(motor_SinkHelper);
             }
@@ -270,15 +270,15 @@ namespace MotorInfo
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    int num = 0;
+                    int i = 0;
                     if (0 < count)
                     {
                         while (true)
                         {
-                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[num];
+                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[i];
                             if (motor_SinkHelper.m_KeyDownDelegate != null && motor_SinkHelper.m_KeyDownDelegate.Equals(handler))
                             {
-                                m_aEventSinkHelpers.RemoveAt(num);
+                                m_aEventSinkHelpers.RemoveAt(i);
                                 m_ConnectionPoint.Unadvise(motor_SinkHelper.m_dwCookie);
                                 if (count > 1)
                                 {
@@ -290,8 +290,8 @@ namespace MotorInfo
                                 m_aEventSinkHelpers = null;
                                 break;
                             }
-                            num++;
-                            if (num >= count)
+                            i++;
+                            if (i >= count)
                             {
                                 break;
                             }
@@ -312,7 +312,7 @@ namespace MotorInfo
         {
             System.Threading.Monitor.Enter(this);
             __Motor_SinkHelper motor_SinkHelper = default(__Motor_SinkHelper);
-            int num = default(int);
+            int dwCookie = default(int);
             try
             {
                 if (m_ConnectionPoint == null)
@@ -320,9 +320,9 @@ namespace MotorInfo
                     Init();
                 }
                 motor_SinkHelper = new __Motor_SinkHelper();
-                num = 0;
-                m_ConnectionPoint.Advise(motor_SinkHelper, out num);
-                motor_SinkHelper.m_dwCookie = num;
+                dwCookie = 0;
+                m_ConnectionPoint.Advise(motor_SinkHelper, out dwCookie);
+                motor_SinkHelper.m_dwCookie = dwCookie;
                 motor_SinkHelper.m_KeyPressDelegate = handler;
                 m_aEventSinkHelpers.Add(motor_SinkHelper);
             }
@@ -343,15 +343,15 @@ namespace MotorInfo
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    int num = 0;
+                    int i = 0;
                     if (0 < count)
                     {
                         while (true)
                         {
-                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[num];
+                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[i];
                             if (motor_SinkHelper.m_KeyPressDelegate != null && motor_SinkHelper.m_KeyPressDelegate.Equals(handler))
                             {
-                                m_aEventSinkHelpers.RemoveAt(num);
+                                m_aEventSinkHelpers.RemoveAt(i);
                                 m_ConnectionPoint.Unadvise(motor_SinkHelper.m_dwCookie);
                                 if (count > 1)
                                 {
@@ -363,8 +363,8 @@ namespace MotorInfo
                                 m_aEventSinkHelpers = null;
                                 break;
                             }
-                            num++;
-                            if (num >= count)
+                            i++;
+                            if (i >= count)
                             {
                                 break;
                             }
@@ -385,7 +385,7 @@ namespace MotorInfo
         {
             System.Threading.Monitor.Enter(this);
             __Motor_SinkHelper motor_SinkHelper = default(__Motor_SinkHelper);
-            int num = default(int);
+            int dwCookie = default(int);
             try
             {
                 if (m_ConnectionPoint == null)
@@ -393,9 +393,9 @@ namespace MotorInfo
                     Init();
                 }
                 motor_SinkHelper = new __Motor_SinkHelper();
-                num = 0;
-                m_ConnectionPoint.Advise(motor_SinkHelper, out num);
-                motor_SinkHelper.m_dwCookie = num;
+                dwCookie = 0;
+                m_ConnectionPoint.Advise(motor_SinkHelper, out dwCookie);
+                motor_SinkHelper.m_dwCookie = dwCookie;
                 motor_SinkHelper.m_KeyUpDelegate = handler;
                 m_aEventSinkHelpers.Add(motor_SinkHelper);
             }
@@ -416,15 +416,15 @@ namespace MotorInfo
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    int num = 0;
+                    int i = 0;
                     if (0 < count)
                     {
                         while (true)
                         {
-                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[num];
+                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[i];
                             if (motor_SinkHelper.m_KeyUpDelegate != null && motor_SinkHelper.m_KeyUpDelegate.Equals(handler))
                             {
-                                m_aEventSinkHelpers.RemoveAt(num);
+                                m_aEventSinkHelpers.RemoveAt(i);
                                 m_ConnectionPoint.Unadvise(motor_SinkHelper.m_dwCookie);
                                 if (count > 1)
                                 {
@@ -436,8 +436,8 @@ namespace MotorInfo
                                 m_aEventSinkHelpers = null;
                                 break;
                             }
-                            num++;
-                            if (num >= count)
+                            i++;
+                            if (i >= count)
                             {
                                 break;
                             }
@@ -458,7 +458,7 @@ namespace MotorInfo
         {
             System.Threading.Monitor.Enter(this);
             __Motor_SinkHelper motor_SinkHelper = default(__Motor_SinkHelper);
-            int num = default(int);
+            int dwCookie = default(int);
             try
             {
                 if (m_ConnectionPoint == null)
@@ -466,9 +466,9 @@ namespace MotorInfo
                     Init();
                 }
                 motor_SinkHelper = new __Motor_SinkHelper();
-                num = 0;
-                m_ConnectionPoint.Advise(motor_SinkHelper, out num);
-                motor_SinkHelper.m_dwCookie = num;
+                dwCookie = 0;
+                m_ConnectionPoint.Advise(motor_SinkHelper, out dwCookie);
+                motor_SinkHelper.m_dwCookie = dwCookie;
                 motor_SinkHelper.m_MouseDownDelegate = handler;
                 m_aEventSinkHelpers.Add(motor_SinkHelper);
             }
@@ -489,15 +489,15 @@ namespace MotorInfo
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    int num = 0;
+                    int i = 0;
                     if (0 < count)
                     {
                         while (true)
                         {
-                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[num];
+                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[i];
                             if (motor_SinkHelper.m_MouseDownDelegate != null && motor_SinkHelper.m_MouseDownDelegate.Equals(handler))
                             {
-                                m_aEventSinkHelpers.RemoveAt(num);
+                                m_aEventSinkHelpers.RemoveAt(i);
                                 m_ConnectionPoint.Unadvise(motor_SinkHelper.m_dwCookie);
                                 if (count > 1)
                                 {
@@ -509,8 +509,8 @@ namespace MotorInfo
                                 m_aEventSinkHelpers = null;
                                 break;
                             }
-                            num++;
-                            if (num >= count)
+                            i++;
+                            if (i >= count)
                             {
                                 break;
                             }
@@ -531,7 +531,7 @@ namespace MotorInfo
         {
             System.Threading.Monitor.Enter(this);
             __Motor_SinkHelper motor_SinkHelper = default(__Motor_SinkHelper);
-            int num = default(int);
+            int dwCookie = default(int);
             try
             {
                 if (m_ConnectionPoint == null)
@@ -539,9 +539,9 @@ namespace MotorInfo
                     Init();
                 }
                 motor_SinkHelper = new __Motor_SinkHelper();
-                num = 0;
-                m_ConnectionPoint.Advise(motor_SinkHelper, out num);
-                motor_SinkHelper.m_dwCookie = num;
+                dwCookie = 0;
+                m_ConnectionPoint.Advise(motor_SinkHelper, out dwCookie);
+                motor_SinkHelper.m_dwCookie = dwCookie;
                 motor_SinkHelper.m_MouseMoveDelegate = handler;
                 m_aEventSinkHelpers.Add(motor_SinkHelper);
             }
@@ -562,15 +562,15 @@ namespace MotorInfo
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    int num = 0;
+                    int i = 0;
                     if (0 < count)
                     {
                         while (true)
                         {
-                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[num];
+                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[i];
                             if (motor_SinkHelper.m_MouseMoveDelegate != null && motor_SinkHelper.m_MouseMoveDelegate.Equals(handler))
                             {
-                                m_aEventSinkHelpers.RemoveAt(num);
+                                m_aEventSinkHelpers.RemoveAt(i);
                                 m_ConnectionPoint.Unadvise(motor_SinkHelper.m_dwCookie);
                                 if (count > 1)
                                 {
@@ -582,8 +582,8 @@ namespace MotorInfo
                                 m_aEventSinkHelpers = null;
                                 break;
                             }
-                            num++;
-                            if (num >= count)
+                            i++;
+                            if (i >= count)
                             {
                                 break;
                             }
@@ -604,7 +604,7 @@ namespace MotorInfo
         {
             System.Threading.Monitor.Enter(this);
             __Motor_SinkHelper motor_SinkHelper = default(__Motor_SinkHelper);
-            int num = default(int);
+            int dwCookie = default(int);
             try
             {
                 if (m_ConnectionPoint == null)
@@ -612,9 +612,9 @@ namespace MotorInfo
                     Init();
                 }
                 motor_SinkHelper = new __Motor_SinkHelper();
-                num = 0;
-                m_ConnectionPoint.Advise(motor_SinkHelper, out num);
-                motor_SinkHelper.m_dwCookie = num;
+                dwCookie = 0;
+                m_ConnectionPoint.Advise(motor_SinkHelper, out dwCookie);
+                motor_SinkHelper.m_dwCookie = dwCookie;
                 motor_SinkHelper.m_MouseUpDelegate = handler;
                 m_aEventSinkHelpers.Add(motor_SinkHelper);
             }
@@ -635,15 +635,15 @@ namespace MotorInfo
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    int num = 0;
+                    int i = 0;
                     if (0 < count)
                     {
                         while (true)
                         {
-                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[num];
+                            __Motor_SinkHelper motor_SinkHelper = (__Motor_SinkHelper)m_aEventSinkHelpers[i];
                             if (motor_SinkHelper.m_MouseUpDelegate != null && motor_SinkHelper.m_MouseUpDelegate.Equals(handler))
                             {
-                                m_aEventSinkHelpers.RemoveAt(num);
+                                m_aEventSinkHelpers.RemoveAt(i);
                                 m_ConnectionPoint.Unadvise(motor_SinkHelper.m_dwCookie);
                                 if (count > 1)
                                 {
@@ -655,8 +655,8 @@ namespace MotorInfo
                                 m_aEventSinkHelpers = null;
                                 break;
                             }
-                            num++;
-                            if (num >= count)
+                            i++;
+                            if (i >= count)
                             {
                                 break;
                             }
