@@ -34,24 +34,24 @@ namespace MotorInfo
             Guid riid = default(Guid);
             // These 16 bytes form the interface ID that FindConnectionPoint is asked for; new
             // Guid(byte[]) requires exactly 16 bytes.
-            byte[] array = new byte[16];
-            array[0] = 161;
-            array[1] = byte.MaxValue;
-            array[2] = 173;
-            array[3] = 193;
-            array[4] = 142;
-            array[5] = 124;
-            array[6] = 238;
-            array[7] = 74;
-            array[8] = 160;
-            array[9] = 238;
-            array[10] = 115;
-            array[11] = 222;
-            array[12] = 28;
-            array[13] = 229;
-            array[14] = 8;
-            array[15] = 52;
-            riid = new Guid(array);
+            byte[] iidBytes = new byte[16];
+            iidBytes[0] = 161;
+            iidBytes[1] = byte.MaxValue;
+            iidBytes[2] = 173;
+            iidBytes[3] = 193;
+            iidBytes[4] = 142;
+            iidBytes[5] = 124;
+            iidBytes[6] = 238;
+            iidBytes[7] = 74;
+            iidBytes[8] = 160;
+            iidBytes[9] = 238;
+            iidBytes[10] = 115;
+            iidBytes[11] = 222;
+            iidBytes[12] = 28;
+            iidBytes[13] = 229;
+            iidBytes[14] = 8;
+            iidBytes[15] = 52;
+            riid = new Guid(iidBytes);
             // A failing HRESULT here surfaces as an exception. m_ConnectionPoint then stays null,
             // so the next add retries the lookup.
             m_ConnectionPointContainer.FindConnectionPoint(ref riid, out ppCP);
