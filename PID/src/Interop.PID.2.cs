@@ -241,9 +241,7 @@ namespace PID
             // Lookup runs lazily on the first add rather than in the constructor, so wrapping an
             // object costs no COM call until an event is subscribed.
             m_ConnectionPointContainer.FindConnectionPoint(ref eventSrcGuid, out point);
-            // The out value is already typed as IConnectionPoint, so this cast keeps the same
-            // reference or null.
-            m_ConnectionPoint = point as System.Runtime.InteropServices.ComTypes.IConnectionPoint;
+            m_ConnectionPoint = point;
 
             // Every add places one sink in this list, and every successful remove takes one out.
             m_aEventSinkHelpers = new System.Collections.ArrayList();
