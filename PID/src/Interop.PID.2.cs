@@ -34,8 +34,8 @@ namespace PID
     
     [ComImport()]
     [GuidAttribute("FA0B9947-8DE0-4CFB-B4F1-4A85D951359B")]
-    [TypeLibTypeAttribute(((short)(4162)))]
-    [InterfaceTypeAttribute(((short)(2)))]
+    [TypeLibTypeAttribute(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
+    [InterfaceTypeAttribute(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DIPIDControlEvents
     {
         
@@ -79,7 +79,7 @@ namespace PID
     /// The coclass attribute ties this interface to PIDControlClass, which supplies the
     /// _DIPIDControl members it inherits.
     /// </summary>
-    [TypeLibTypeAttribute(((short)(8)))]
+    [TypeLibTypeAttribute(TypeLibTypeFlags.FPreDeclId)]
     [CoClassAttribute(typeof(PIDControlClass))]
     [GuidAttribute("B72F530D-C917-4F3C-9B97-A1A757D1A909")]
     [ComVisibleAttribute(false)]
