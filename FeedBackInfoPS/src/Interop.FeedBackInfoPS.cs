@@ -54,36 +54,36 @@ namespace FeedBackInfoPS
         }
 
         /// <summary>
-        /// The ref parameters are marshaled In/Out, so a handler that changes a or b hands the new
+        /// The ref parameters are marshaled In/Out, so a handler that changes KeyCode or Shift hands the new
         /// value back to the control through the ref argument.
         /// </summary>
-        public void KeyDown(ref short a, ref short b)
+        public void KeyDown(ref short KeyCode, ref short Shift)
         {
             if (this.m_KeyDownDelegate != null)
             {
-                this.m_KeyDownDelegate(ref a, ref b);
+                this.m_KeyDownDelegate(ref KeyCode, ref Shift);
                 return;
             }
         }
 
         /// <summary>
-        /// A handler can overwrite a through the ref argument, and the new value is returned to the
+        /// A handler can overwrite KeyAscii through the ref argument, and the new value is returned to the
         /// control.
         /// </summary>
-        public void KeyPress(ref short a)
+        public void KeyPress(ref short KeyAscii)
         {
             if (this.m_KeyPressDelegate != null)
             {
-                this.m_KeyPressDelegate(ref a);
+                this.m_KeyPressDelegate(ref KeyAscii);
                 return;
             }
         }
 
-        public void KeyUp(ref short a, ref short b)
+        public void KeyUp(ref short KeyCode, ref short Shift)
         {
             if (this.m_KeyUpDelegate != null)
             {
-                this.m_KeyUpDelegate(ref a, ref b);
+                this.m_KeyUpDelegate(ref KeyCode, ref Shift);
                 return;
             }
         }
@@ -92,29 +92,29 @@ namespace FeedBackInfoPS
         /// Arguments pass through unchanged in the same order as the dispatch interface: two
         /// shorts, then two floats.
         /// </summary>
-        public void MouseDown(ref short a, ref short b, ref float c, ref float d)
+        public void MouseDown(ref short Button, ref short Shift, ref float X, ref float Y)
         {
             if (this.m_MouseDownDelegate != null)
             {
-                this.m_MouseDownDelegate(ref a, ref b, ref c, ref d);
+                this.m_MouseDownDelegate(ref Button, ref Shift, ref X, ref Y);
                 return;
             }
         }
 
-        public void MouseMove(ref short a, ref short b, ref float c, ref float d)
+        public void MouseMove(ref short Button, ref short Shift, ref float X, ref float Y)
         {
             if (this.m_MouseMoveDelegate != null)
             {
-                this.m_MouseMoveDelegate(ref a, ref b, ref c, ref d);
+                this.m_MouseMoveDelegate(ref Button, ref Shift, ref X, ref Y);
                 return;
             }
         }
 
-        public void MouseUp(ref short a, ref short b, ref float c, ref float d)
+        public void MouseUp(ref short Button, ref short Shift, ref float X, ref float Y)
         {
             if (this.m_MouseUpDelegate != null)
             {
-                this.m_MouseUpDelegate(ref a, ref b, ref c, ref d);
+                this.m_MouseUpDelegate(ref Button, ref Shift, ref X, ref Y);
                 return;
             }
         }
